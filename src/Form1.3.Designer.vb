@@ -1,0 +1,53 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label62 As System.Windows.Forms.Label
+    Friend WithEvents ShapeContainer2 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+    Friend WithEvents LineShape1 As Microsoft.VisualBasic.PowerPacks.LineShape
+    Friend WithEvents pnlinfo As System.Windows.Forms.Panel
+    Friend WithEvents txtinfo As System.Windows.Forms.TextBox
+    Friend WithEvents Label63 As System.Windows.Forms.Label
+    Friend WithEvents lbldev As System.Windows.Forms.Label
+    Friend WithEvents pictracksout As System.Windows.Forms.PictureBox
+    Friend WithEvents pictracksin As System.Windows.Forms.PictureBox
+    Friend WithEvents piccwin As System.Windows.Forms.PictureBox
+    Friend WithEvents piccwout As System.Windows.Forms.PictureBox
+    Friend WithEvents lbldev2 As System.Windows.Forms.Label
+    Friend WithEvents picroad As System.Windows.Forms.PictureBox
+    Friend WithEvents LineShape2 As Microsoft.VisualBasic.PowerPacks.LineShape
+    Friend WithEvents chkwallright As System.Windows.Forms.CheckBox
+    Friend WithEvents chkwallleft As System.Windows.Forms.CheckBox
+    Friend WithEvents Label64 As System.Windows.Forms.Label
+    Friend WithEvents chkright As System.Windows.Forms.CheckBox
+    Friend WithEvents chkleft As System.Windows.Forms.CheckBox
+    Friend WithEvents Label59 As System.Windows.Forms.Label
+    Friend WithEvents PictureBox3 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox4 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox6 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox7 As System.Windows.Forms.PictureBox
+    Friend WithEvents Label65 As System.Windows.Forms.Label
+    Friend WithEvents Label66 As System.Windows.Forms.Label
+    Friend WithEvents Label67 As System.Windows.Forms.Label
+    Friend WithEvents Label68 As System.Windows.Forms.Label
+    Friend WithEvents btncop008 As System.Windows.Forms.Button
+    Friend WithEvents Panel5 As System.Windows.Forms.Panel
+    Friend WithEvents btntandem As System.Windows.Forms.RadioButton
+    Friend WithEvents btnsingle As System.Windows.Forms.RadioButton
+    Friend WithEvents Label69 As System.Windows.Forms.Label
+    Friend WithEvents lbldippinhgt As System.Windows.Forms.Label
+    Friend WithEvents Label70 As System.Windows.Forms.Label
+    Friend WithEvents btnSwapEnd As System.Windows.Forms.Button
+    Friend WithEvents Label71 As System.Windows.Forms.Label
+    Friend WithEvents Label72 As System.Windows.Forms.Label
+    Friend WithEvents lblwallcl2 As System.Windows.Forms.Label
+    Friend WithEvents txtwallcl As System.Windows.Forms.Label
+    Friend WithEvents lblwallcl1 As System.Windows.Forms.Label
+    Friend WithEvents pnlmax2 As System.Windows.Forms.Panel
+    Friend WithEvents Label42 As System.Windows.Forms.Label
+    Friend WithEvents btnSave As System.Windows.Forms.Button
+    Friend WithEvents AdvancedTimer As System.Windows.Forms.Timer
+    Friend WithEvents btnAdditionalInfo As System.Windows.Forms.Button
+    Friend WithEvents ProgressBar1 As System.Windows.Forms.ProgressBar
+    Friend WithEvents BtnGetMaxHeight As System.Windows.Forms.Button
+    Friend WithEvents pnlmax As System.Windows.Forms.Panel
+End Class

@@ -1,0 +1,3 @@
+Public Class emulator
+
+End Class
