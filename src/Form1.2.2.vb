@@ -553,14 +553,14 @@ Partial Public Class Form1
     Private Sub setValidOptions()
         pnlExt.Visible = False
         pnlTeleDippOut.Visible = False
-        If Not IsInitialised Then Exit Sub
+        If Not Initialised Then Exit Sub
         AnalogInputChannel.ReadAllChannels()
         Try
-            If AnalogInputChannels.Item(1).IsAllocated AndAlso extensionOpt = eExtensionOpt.dipper AndAlso dwAltDipFit = 0 Then ' channels zero based 12/01/2012
+            If AnalogInputChannels(1).IsAllocated AndAlso extensionOpt = eExtensionOpt.dipper AndAlso dwAltDipFit = 0 Then ' channels zero based 12/01/2012
                 'And criteria added to allow display of distance output label differently in v 8.03 07/07/2011
                 pnlExt.Visible = True
                 pnlTeleDippOut.Visible = True
-            ElseIf AnalogInputChannels.Item(3).IsAllocated AndAlso extensionOpt = eExtensionOpt.jib AndAlso radJib.Checked Then ' channels zero based
+            ElseIf AnalogInputChannels(3).IsAllocated AndAlso extensionOpt = eExtensionOpt.jib AndAlso radJib.Checked Then ' channels zero based
                 ' normally radAltDip.Checked will be secondary false 7/8/2014
                 pnlExt.Visible = True
                 pnlTeleDippOut.Visible = True

@@ -35,7 +35,7 @@ Partial Public Class Form1
 
         'This call is required by the Windows Form Designer.
         InitializeComponent()
-        IsInitialised = True
+        Initialised = True
 
         'Add any initialization after the InitializeComponent() call
 

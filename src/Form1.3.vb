@@ -866,4 +866,264 @@ Partial Public Class Form1
 
 #End Region
 
+#Region " Moved from Form1.3.2.vb (members no other piece holds) "
+
+    ' *****************************************************************************
+    ' Proc name : UpdateDisplay
+    ' Parameters :
+    ' Returns :  None 
+    ' Desc: Display results on screen
+    '
+    ' *****************************************************************************
+    Private Sub UpdateDisplay()
+        Dim ht As Double
+        Dim num As Double
+
+        ' Rating and lift status are shown only when capacity is below 99000.0. The maximum height
+        ' lines at the end of this method run in every case.
+        If dataFoundAtLowestCapacity.capacity < 99000.0 Then
+
+            colmarcwtout()
+
+            If dataFoundAtLowestCapacity.pressureLtd = 1 Then
+
+                updatecapacity()
+
+                ' The asterisk goes onto the text left in lblRat by updatecapacity(), so that call
+                ' must stay first.
+                lblRat.Text &= "*"
+                LblNotOk.Visible = True
+                LblNotOk.Text = "Hydraulics Lmtd"
+
+            Else
+                updatecapacity()
+
+            End If
+            ' get max highest lift point >  < highest reached lift point
+
+            If Val(lblRat.Text) > Val(lblTotalLoad.Text) And planning.TopFound = dblHeightMax Then
+                ' Green only when the rating exceeds the total load and TopFound equals
+                ' dblHeightMax exactly, compared as Doubles.
+                lblLiftOk.BackColor = Color.LimeGreen
+                ' Any failure in this block is swallowed, leaving lblLiftOk green with its earlier
+                ' text.
+                Try
+
+                    ' Utilisation percentage: TargetLoad 4600 with a rating of "5.0" gives 4600 /
+                    ' 5000 * 100 = 92, shown as "92%".
+                    Dim strpercentage As String = Format(((planning.TargetLoad / (Val(lblRat.Text) * 1000)) * 100), "00")
+                    lblLiftOk.Text = strpercentage & "%"
+                    ' The 90% test uses the rounded text, so 90.4 reads as 90 and passes, while
+                    ' 90.6 reads as 91 and needs authorisation.
+                    Double.TryParse(strpercentage, num)
+
+                    If num > 90.0 Then
+                        LblNotOk.Visible = True
+                        LblNotOk.Text = "Authorisation Req"
+                        lblLiftOk.BackColor = Color.Orange
+                        planning.Info = "Available lift capacity is above the 90% threshold allowed by COP Standard."
+                        frmMsg.Show(planning.Info, vbOKOnly, 20000, "Ok", "Cancel")
+
+                        txtinfo.Text &= "Available lift capacity is above the 90% threshold allowed by COP" & planning.termstr
+
+                    End If
+
+                Catch
+
+                End Try
+
+            Else
+
+
+                ' The out-of-reach message takes precedence over "Out of Capacity" when its flag
+                ' is set.
+                If (planning.heightOutOfReachMessageShown = True) Then
+                    LblNotOk.Visible = True
+                    LblNotOk.Text = Messages.dsOutOfReach
+                Else
+                    LblNotOk.Visible = True
+                    LblNotOk.Text = "Out of Capacity"
+                End If
+
+            End If
+
+        End If
+        ht = dblCabHeight
+
+        If (dwRoadDuty <> 1) Then
+
+            ht = ht + dblYsRl - dblYs
+
+        ElseIf (dwStabDuty = 1) Then
+
+            ht = ht + dblYsStab - dblYs
+
+        End If
+        ' TopHighest is in mm, so 12345 shows as "12.35".
+        lblMaxHeight.Text = Format((planning.TopHighest / 1000.0), "0.00")
+
+        txtinfo.Text &= "Machine Overall Max Height " & lblMaxHeight.Text & " m" & planning.termstr
+
+    End Sub
+
+    ' *****************************************************************************
+    ' Proc name : ReflectSlewRange
+    ' Parameters : slewMin (ByRef) - notional slew minimum
+    '              slewMax (ByRef) - notional slew maximum
+    ' Returns :  None 
+    ' Desc: converts a calculated slew range to a display one
+    ' *****************************************************************************
+    Private Sub ReflectSlewRange(ByRef slewMin As Integer, ByRef slewMax As Integer)
+        ' A full 0..360 range is symmetric, so it is returned unchanged. Every other range is
+        ' mirrored about the 180° line.
+        If ((slewMin = 0) AndAlso (slewMax = 360)) Then
+            Return
+        End If
+
+        Dim temp As Integer = slewMin
+        Dim temp2 As Integer = slewMax
+
+        ' Each end maps to the other: new max = 180 - old min (540 - old min above 180), new min =
+        ' 180 - old max (540 - old max above 180). For example 20..340 becomes 200..160, and
+        ' 200..160 maps back to 20..340, so applying it twice restores the input. The new min can
+        ' exceed the new max, and callers add 360 in that case.
+        If temp <= 180 Then
+            slewMax = 180 - temp
+        Else
+            slewMax = 540 - temp
+        End If
+
+        If temp2 > 180 Then
+            slewMin = 540 - temp2
+        Else
+            slewMin = 180 - temp2
+        End If
+    End Sub
+
+    ' *****************************************************************************
+    ' Proc name : SetupSafeArcs
+    ' Parameters : None
+    ' Returns :  boolean - were arcs found?
+    ' Desc: setup safe gn to rd arcs
+    '
+    ' *****************************************************************************
+    Private Function SetupSafeArcs() As Boolean
+        Dim arcsFoundFlag As Boolean = False
+        planning.StubStart = txtStub.Text
+
+        'initialise GNRD tables
+        Dim i As Integer = 0
+        ' Every entry must start at -1, because an arc is only counted once both its GntoRd and
+        ' RdtoGn slots have left -1.
+        Do While i < 360
+            GntoRd(i) = -1
+            RdtoGn(i) = -1
+            i = i + 1
+        Loop
+
+        Application.DoEvents()
+
+        'outer loop across entire machine slew range, find where next GnToRd and RdToGn combination occurs
+        numberOfArcsFound = 0
+        planning.Redfound = False
+        Dim slew As Integer
+        ' Scans one full turn from 270 (270..629) for the first red slew, so the arc scan below
+        ' starts inside a red region and never splits a green arc at its start.
+        For slew = 270 To 629 Step planning.dwStepped
+            If Gn(slew) = False Then
+                planning.Redfound = True
+                Exit For
+            End If
+        Next slew
+
+        'second loop up to next set-up before turnaround, until end of safe arc is found
+        If (Redfound = True) Then
+
+            ' Starting on red, the first edge met is always red to green (RdtoGn), and a later
+            ' GntoRd closes the arc. Gn is read at inner + dwStepped, so indices reach slew + 359
+            ' + dwStepped.
+            For inner = slew To (slew + 359) Step planning.dwStepped
+                ' GntoRd holds the last green slew before red.
+                If (Gn(inner) = True And Gn(inner + planning.dwStepped) = False) Then
+                    planning.GntoRd(numberOfArcsFound) = inner
+                End If
+
+                ' RdtoGn holds the first green slew after red, one step past the change.
+                If (Gn(inner) = False And Gn(inner + planning.dwStepped) = True) Then
+                    planning.RdtoGn(numberOfArcsFound) = inner + planning.dwStepped
+                End If
+
+                ' Once both ends of the current arc are set, they are folded into 0..359 (400
+                ' becomes 40). The next index is still -1 and takes the next arc.
+                If (planning.GntoRd(numberOfArcsFound) <> (-1) And planning.RdtoGn(numberOfArcsFound) <> (-1)) Then
+                    arcsFoundFlag = True
+                    planning.GntoRd(numberOfArcsFound) = planning.GntoRd(numberOfArcsFound) Mod 360
+                    planning.RdtoGn(numberOfArcsFound) = planning.RdtoGn(numberOfArcsFound) Mod 360
+                    numberOfArcsFound = numberOfArcsFound + 1
+                End If
+            Next inner
+
+        Else
+            ' No red slew at all means the whole circle is safe, so this succeeds with zero arcs.
+            ' False is returned only when red exists but no arc was closed.
+            arcsFoundFlag = True
+        End If
+
+        Return arcsFoundFlag
+    End Function
+
+    ' *****************************************************************************
+    ' Proc name : ClearDataFoundAtLowestCapacity
+    ' Parameters : none
+    ' Returns :  none
+    ' Desc: Clears the data found from the calculation procedure
+    '
+    ' *****************************************************************************
+    Private Sub ClearDataFoundAtLowestCapacity()
+        txtSlew.Text = "--.--"
+        txtRad.Text = "--.--"
+        txtHgt.Text = "--.--"
+        txtCant2.Text = "--.--"
+        txtGrad2.Text = "--.--"
+        txtStub.Text = "--.--"
+        txtFore.Text = "--.--"
+        txtDipp.Text = "--.--"
+        txtJib.Text = "--.--"
+    End Sub
+
+    ' *****************************************************************************
+    ' Proc name : DisplayDataFoundAtLowestCapacity
+    ' Returns :  none
+    ' Desc: Displays the data found from the calculation procedure
+    '
+    ' *****************************************************************************
+    Private Sub DisplayDataFoundAtLowestCapacity()
+        txtSlew.Text = Format(dataFoundAtLowestCapacity.slew, "0")
+        ' Radius and height are in mm, so 7460 shows as "7.5".
+        txtRad.Text = Format(dataFoundAtLowestCapacity.radius / 1000.0, "0.0")
+        txtHgt.Text = Format(dataFoundAtLowestCapacity.height / 1000.0, "0.0")
+        txtCant2.Text = Format(dataFoundAtLowestCapacity.cant, "0.0")
+        txtGrad2.Text = Format(dataFoundAtLowestCapacity.grad, "0.0")
+        txtStub.Text = Format(dataFoundAtLowestCapacity.stub, "0")
+
+        ' Fore is filled only when dblMf is nonzero. Otherwise the box is disabled and keeps its
+        ' earlier text, such as "--.--".
+        If (dblMf <> 0) Then
+            txtFore.Text = Format(dataFoundAtLowestCapacity.fore, "0")
+            txtFore.Enabled = True
+        Else
+            txtFore.Enabled = False
+        End If
+
+        txtDipp.Text = Format(dataFoundAtLowestCapacity.dipp, "0")
+
+        If radJib.Checked Then
+            txtJib.Text = Format(dataFoundAtLowestCapacity.jib, "0")
+            txtJib.Enabled = True
+        Else
+            txtJib.Enabled = False
+        End If
+    End Sub
+#End Region
+
 End Class

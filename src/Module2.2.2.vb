@@ -165,7 +165,7 @@ Partial Module Module2
 
     End Enum
 
-    Public Enum eAnalogInputChannels
+    Public Enum AnalogInputId
 
         BucketPressure = 0
 
@@ -194,5 +194,50 @@ Partial Module Module2
         dipper = 1
         jib = 2
 
+    End Enum
+    ''' <summary>
+    ''' Index of BackStabilitiesStandard and BackStabilitiesCwtOut: the rail axle lock state, in the
+    ''' order of enumAxleLockState and of the BACKING.CSV rail sections.
+    ''' </summary>
+    Public Enum BackStabilityIndex
+        Unlocked = 0
+        Locked = 1
+        FrontLockedRearUnlocked = 2
+        FrontUnlockedRearLocked = 3
+    End Enum
+
+    ''' <summary>
+    ''' Index of AngleBackStability.dblLimits: 1 up-cant beyond dwUpCant, 2 up-cant within it,
+    ''' 3 down-cant within dwDownCant, 4 down-cant beyond it.
+    ''' </summary>
+    Public Enum BackStabilityPosition
+        StubLimit1 = 0
+        StubLimit2 = 1
+        StubLimit3 = 2
+        StubLimit4 = 3
+    End Enum
+
+    ''' <summary>The names that UserFileRead reads user.dat under; UserFileSave writes the same values.</summary>
+    Public Enum TURRET
+        FORWARD = ctlNorvinixLimitsSetup.Sector.Front
+        REVERSE = ctlNorvinixLimitsSetup.Sector.Rear
+    End Enum
+
+    Public Enum BS
+        TP1 = BackStabilityIndex.Unlocked
+        TP2 = BackStabilityIndex.Locked
+        DAYTON1 = BackStabilityIndex.FrontLockedRearUnlocked
+        DAYTON2 = BackStabilityIndex.FrontUnlockedRearLocked
+        UP = BackStabilityPosition.StubLimit1
+        DOWN = BackStabilityPosition.StubLimit2
+        SLEW_MINUS = BackStabilityPosition.StubLimit3
+        SLEW_PLUS = BackStabilityPosition.StubLimit4
+    End Enum
+
+    ''' <summary>dwLogIcon: the state of trace logging, worst last.</summary>
+    Public Enum eLogStatus
+        LogOK = 0
+        LogWarning = 1
+        LogError = 2
     End Enum
 End Module

@@ -4,11 +4,13 @@ Partial Public Module Module2
 
     Public dblTipFormat As Double = 0
     Public dblBackFormat As Double = 0
+#If False Then ' older copy, out of the build (../shared/MERGE-MAP.md)
     ''' <summary>
     ''' VB date literals are always read as month/day/year, whatever the culture of the machine
     ''' running the program.
     ''' </summary>
     Public ISSUEDATE As DateTime = #3/13/2019#
+#End If
 
     Public eStabiliserType As enumStabiliserType = enumStabiliserType.FourCorners
 
@@ -637,11 +639,7 @@ Partial Public Module Module2
     Public dwLUL As UInt16 = 0
     Public dwRoadDisp As UInt16 = 1
 
-        ''' <summary>
-        ''' Dim at module level is Private, so this field is visible only inside Module2, unlike the
-        ''' Public fields around it. Change it to Public before using it from another file.
-        ''' </summary>
-        Dim dwPressLtd As UInt16 = 0              'limiting output pressure
+        Public dwPressLtd As UInt16 = 0              'limiting output pressure
 #Region "variable declarations"
 
     Public dwNoCommsA As UInt16 = 0           ' flag to indicate that no PLC comms is established
@@ -703,7 +701,7 @@ Partial Public Module Module2
     Public IncludedAngles(4) As Double
     Public MinIncludedAngles(4) As Double
     Public MaxIncludedAngles(4) As Double
-    Public dwCBStab As UInt16 = 0             ' lowest permitted moment or R
+    Public dwCBStab As Integer = 0             ' lowest permitted moment or R; -1 where the calc does not suit
     ''' <summary>
     ''' The bounds are inclusive upper indices, so this is 4 x 4 x 2 x 36 = 1152 elements.
     ''' TippingCRd below holds 2 x 36 = 72 and TippingCRl2W holds 4 x 2 x 36 = 288.
@@ -765,6 +763,10 @@ Partial Public Module Module2
     Public dwALOtick As UInt16 = 0
     Public dwNoCommsS As UInt16 = 0 'flag to indicate that no PLC comms is established
     Public dbSafeFlags As UInt16 = 0 'mostly indicates whether safety o/p files are present
+    ' dbSafeFlags bits for a recent radius, height and slew mismatch (slew is the &H8 that DoMismatch tests)
+    Public Const SFbRadMis As UInt16 = &H2
+    Public Const SFbHgtMis As UInt16 = &H4
+    Public Const SFbSlwMis As UInt16 = &H8
     Public dbSafeCVers As UInt16 = 0 'safety version prior to reading its o/p's
     Public dblSlewS As Double = 0             ' safety boards slew
     ''' <summary>

@@ -4,12 +4,14 @@ Imports System.IO
 
 Partial Module Module2
 
+#If False Then ' older copy, out of the build (../shared/MERGE-MAP.md)
     ''' <summary>
     ''' This masks the low byte when CRC16 takes a value apart.
     ''' </summary>
     Public Const OP3CRIT As Integer = 255
 
     Public Declare Function SetSystemPowerState Lib "Coredll" (ByVal psState As String, ByVal StateFlags As Integer, ByVal Options As Integer) As Integer
+#End If
 
 
     ''' <summary>

@@ -22,6 +22,7 @@ Partial Module Module2
     '  Options
     '  WSS Conf Settings
 
+#If False Then ' older copy, out of the build (../shared/MERGE-MAP.md)
     ' Enumerated for settings.dat intNationalRules
     Public Enum enumNationalRules
         ''' <summary>
@@ -40,6 +41,7 @@ Partial Module Module2
         lvdtPS10v
         lvdtWheatstone
     End Enum
+#End If
 
     '+++++++++++++End settings.inillib.dat++++++++++++++++++++++++++++++++++++++++++++++++++++++++++
 

@@ -1,6 +1,8 @@
 Partial Module Module2
     Public Const HargreavesCut17 As Integer = 17
+#If False Then ' older copy, out of the build (../shared/MERGE-MAP.md)
     Public Const MAIN_DIPPER_HOOKS As Integer = 15
+#End If
 
     Public Sub SpecialFileSave()
         Dim strfile As String

@@ -544,6 +544,7 @@ Partial Module Module2
     End Sub
 
     Sub BackingFileWrite(ByVal tipfile As String, ByVal OldFile As Boolean)
+        Dim t As String
         Dim TypeHi As Integer = 0
         If blnTwinUnlockRailAxlesEnabled Then
             TypeHi = 3

@@ -117,6 +117,7 @@ Partial Public Module Module2
 
     End Structure
 
+#If False Then ' older copy, out of the build (../shared/MERGE-MAP.md)
     ''' <summary>
     ''' In a Structure, Dim declares a Public member, so all three fields are readable from anywhere
     ''' this type is.
@@ -135,6 +136,7 @@ Partial Public Module Module2
         Dim Furthest As Double
 
     End Structure
+#End If
 
     Class TrackTwistLimit
         Public trackTwist As CantGradAngleSensor()
@@ -1231,6 +1233,7 @@ Partial Public Module Module2
     End Enum
 
 #Region "Tandem Support Check"
+#If False Then ' older copy, out of the build (../shared/MERGE-MAP.md)
     ''' <summary>
     ''' The members have no explicit values, so they are numbered 0 upward in declaration order.
     ''' factorySettings is 0, Sf_maxCutDistZeroGreaterAhead is 9 and Sf_cannotBeSafelyOperated is
@@ -1285,6 +1288,7 @@ Partial Public Module Module2
         AVAILABLE_SLEW
         AVAILABLE_BOTH
     End Enum
+#End If
     ''' <summary>
     ''' The values are UNAVAIL 0, DLL 1 and NEW 2. NEW needs the brackets because it is a VB
     ''' keyword.
@@ -1360,6 +1364,7 @@ Partial Public Module Module2
     ' Used to fix the problem with inverted I/O
     'Module 1 relay feedback 
     'IO configuration demanded by City and Guilds quiet alarm
+#If False Then ' older copy, out of the build (../shared/MERGE-MAP.md)
     Public Enum enumGauges
         ''' <summary>
         ''' The values are explicit, so any stored gauge number keeps its meaning if members are
@@ -1371,6 +1376,7 @@ Partial Public Module Module2
         Cg3700 = 3
         Cg1100 = 4
     End Enum
+#End If
     ' Rail Axles
 
     ''' <summary>

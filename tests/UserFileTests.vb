@@ -1,0 +1,22 @@
+' user.dat: UserFileSave (Module2.6.vb) writes what UserFileRead (Module2.7.vb) reads back.
+<Collection("Program")>
+Public Class UserFileTests
+
+    <Fact>
+    Public Sub SavedUserFileReadsBackTheSameLimits()
+        Using folder As New TempDataFolder()
+            TurretStowedLimits(ctlNorvinixLimitsSetup.Sector.Rear).CCW = 171
+            BackStabilitiesStandard(BackStabilityIndex.Locked).dblLimits(BackStabilityPosition.StubLimit4) = 47
+            BackStabilitiesStandard(BackStabilityIndex.Locked).dwSlewMinus = 66
+            UserFileSave()
+            TurretStowedLimits(ctlNorvinixLimitsSetup.Sector.Rear).CCW = 0
+            BackStabilitiesStandard(BackStabilityIndex.Locked).dblLimits(BackStabilityPosition.StubLimit4) = 0
+            BackStabilitiesStandard(BackStabilityIndex.Locked).dwSlewMinus = 0
+            UserFileRead()
+            Assert.Equal(171.0, TurretStowedLimits(ctlNorvinixLimitsSetup.Sector.Rear).CCW)
+            Assert.Equal(47.0, BackStabilitiesStandard(BackStabilityIndex.Locked).dblLimits(BackStabilityPosition.StubLimit4))
+            Assert.Equal(66, BackStabilitiesStandard(BackStabilityIndex.Locked).dwSlewMinus)
+        End Using
+    End Sub
+
+End Class
