@@ -6,6 +6,59 @@ Partial Public Class Form1
     Private d As String
 
     ''' <summary>
+    ''' Power-up: builds the sensor and back stability objects, reads the machine files (data.dat
+    ''' first, as it sets strDir and, on a PC, the emulation flags before anything opens a port),
+    ''' then leaves the startup text to PowerUpTimer, once the form is on screen.
+    ''' </summary>
+    Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        Dim i As Integer
+        frmForm1 = Me
+        For i = 0 To UBound(AnalogInputChannels)
+            AnalogInputChannels(i) = New AnalogInputChannel
+        Next
+        For i = 0 To UBound(BackStabilitiesStandard)
+            BackStabilitiesStandard(i) = New AngleBackStability
+            BackStabilitiesCwtOut(i) = New AngleBackStability
+        Next
+        DataFileRead()
+        SettingsFileRead()
+        UserFileRead()
+        LangFileRead()
+        LblMachine.Text = strMake
+        LblModel.Text = strModel
+        LblSerNo.Text = strSerNo
+        PowerUpTimer.Start()
+    End Sub
+
+    ''' <summary>
+    ''' Runs once. StartupForm shows the startup text and makes the planner checks, which may close
+    ''' this form; otherwise the form offers the machine's options and is enabled.
+    ''' </summary>
+    Private Sub PowerUpTimer_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles PowerUpTimer.Tick
+        PowerUpTimer.Stop()
+        StartupForm.ShowDialog()
+        If IsDisposed Then Exit Sub
+        setValidOptions()
+        Me.Enabled = True
+    End Sub
+
+    ''' <summary>
+    ''' The designer starts Timer1 but nothing in the planner is timed by it, so the first tick
+    ''' stops it.
+    ''' </summary>
+    Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer1.Tick
+        Timer1.Stop()
+    End Sub
+
+    ''' <summary>
+    ''' On a machine the tandem lift link reads on a foreground thread that would keep the program
+    ''' running after its window has gone, so it is disposed here.
+    ''' </summary>
+    Private Sub Form1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        TandemLiftInterface.Instance.Dispose()
+    End Sub
+
+    ''' <summary>
     ''' Only the left-wall-only case rounds to a whole number; every other wall setting keeps two
     ''' decimals, so 12.346 shows as "12" with just the left wall checked and "12.35" otherwise.
     ''' </summary>
@@ -85,9 +138,9 @@ Partial Public Class Form1
         UserFileSave()
     End Sub
     ''' <summary>
-    ''' Does nothing when planner.dat exists. When it is missing, a wrong passcode closes the form.
-    ''' A correct one saves the user file and writes a fresh planner.dat. Either way
-    ''' plannerfilepresent is set to 0.
+    ''' When planner.dat exists, sets plannerfilepresent to 1 so its checksum is compared. When it
+    ''' is missing, a wrong passcode closes the form. A correct one saves the user file and writes a
+    ''' fresh planner.dat. Either way plannerfilepresent is then set to 0.
     ''' </summary>
     Public Sub plannerdatpresent()
         Dim filename As String = strDir + "\planner.dat"
@@ -105,6 +158,7 @@ Partial Public Class Form1
             planning.plannerfilepresent = 0
             Return
         End If
+        planning.plannerfilepresent = 1
 
     End Sub
     ''' <summary>

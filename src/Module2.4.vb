@@ -18,8 +18,10 @@ Partial Public Module Module2
                 strFile = strDir & "\data.dat"
                 If System.IO.File.Exists(strFile) = False Then
                     'only enter emulation mode if data.dat file is not found on any flash drive
+                    ' CodeBase is the program's own folder even when the assembly runs from a
+                    ' shadow copy; LocalPath turns its file: URI into a plain path.
                     strDir = IO.Path.GetDirectoryName( _
-                      System.Reflection.Assembly.GetExecutingAssembly.GetName.CodeBase)
+                      New Uri(System.Reflection.Assembly.GetExecutingAssembly.GetName.CodeBase).LocalPath)
                     ' Mid is 1-based and IndexOf is 0-based, so lLen + 3 starts two characters
                     ' past the first colon. If there is no colon, the path is used unchanged.
                     lLen = strDir.IndexOf(":")
