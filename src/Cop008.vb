@@ -134,19 +134,11 @@ Public Class COP008
     End Sub
 
     ''' <summary>
-    ''' The bitmap takes the client area size, but the copy uses a fixed 1215 by 444 area.
+    ''' The form draws itself into a bitmap the size of the window, which goes to the clipboard.
     ''' </summary>
     Public Sub copyimage()
-        Dim g1 As Graphics = CreateGraphics()
-        Dim Bmp As New Bitmap(Me.ClientRectangle.Width, Me.ClientRectangle.Height, g1)
-        Dim g2 As Graphics = Graphics.FromImage(Bmp)
-        Dim dc1 As IntPtr = g1.GetHdc
-        Dim dc2 As IntPtr = g2.GetHdc
-        BitBlt(dc2, 0, 0, 1215, 444, dc1, 0, 0, 13369376)
-        ' Both device contexts must be released before the bitmap goes to the clipboard, because
-        ' each Graphics object is locked while its handle is held.
-        g1.ReleaseHdc(dc1)
-        g2.ReleaseHdc(dc2)
+        Dim Bmp As New Bitmap(Me.Width, Me.Height)
+        Me.DrawToBitmap(Bmp, New Rectangle(0, 0, Bmp.Width, Bmp.Height))
         Clipboard.SetImage(Bmp)
     End Sub
 
@@ -300,6 +292,4 @@ Public Class COP008
         Me.Close()
 
     End Sub
-
-    Private Declare Unicode Function BitBlt Lib "gdi32.DLL" (ByVal hdcDest As IntPtr, ByVal nXDest As Integer, ByVal nYDest As Integer, ByVal nWidth As Integer, ByVal nHeight As Integer, ByVal hdcSrc As IntPtr, ByVal nXSrc As Integer, ByVal nYSrc As Integer, ByVal dwRop As Integer) As Boolean
 End Class

@@ -516,9 +516,9 @@ Partial Public Class Form1
         Else
             dwAltDipFit = 0
         End If
-        Call SetupTargetLoad()
-
         Call UserFileRead()
+        ' After UserFileRead, so the lift type chosen here, not user.dat's tandem flag, sets the duty.
+        Call SetupTargetLoad()
         Call SetupGlobals() '7/12/2010 candcable interval 360 > maxslewangle added so angles -360 to 720
         ' Twin unlock rail axles need three passes over the first tipping file, otherwise one.
         If blnTwinUnlockRailAxlesEnabled Then

@@ -588,16 +588,9 @@ Partial Public Class Form1
 
     Private Sub btnClipImage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClipImage.Click
 
-        ' Copies the form's pixels as they appear on screen into a bitmap the size of the client
-        ' area.
-        Dim g1 As Graphics = Me.CreateGraphics
-        Dim MyImage As New Bitmap(Me.ClientRectangle.Width, Me.ClientRectangle.Height, g1)
-        Dim ig2 As Graphics = Graphics.FromImage(MyImage)
-        Dim dc1 As IntPtr = g1.GetHdc
-        Dim dc2 As IntPtr = ig2.GetHdc
-        BitBlt(dc2, 0, 0, Me.Width, Me.Height, dc1, 0, 0, TernaryRasterOperations.SRCCOPY)
-        g1.ReleaseHdc(dc1)
-        ig2.ReleaseHdc(dc2)
+        ' The form draws itself into a bitmap the size of the window.
+        Dim MyImage As New Bitmap(Me.Width, Me.Height)
+        Me.DrawToBitmap(MyImage, New Rectangle(0, 0, MyImage.Width, MyImage.Height))
 
         Clipboard.SetDataObject(MyImage)
 

@@ -657,6 +657,18 @@ Partial Public Class Form1
         Label24.Visible = False
     End Sub
 
+    ''' <summary>
+    ''' Sets the total load and the target load in kg that the lift search lifts. With COP0008 the
+    ''' pick load is the target load per machine (attachments 0.00); the 66% tandem lift duty puts
+    ''' the machine in tandem lift, unpaired, so DoTipping cuts the duty to
+    ''' dwDutyPerCentUnPairedTandem; a wireless tandem is a single lift of the halved loads entered.
+    ''' </summary>
+    Private Sub SetupTargetLoad()
+        lblTotalLoad.Text = Format(Val(txtPickLoad.Text) + Val(txtAttachLoad.Text), "0.00")
+        planning.TargetLoad = Val(lblTotalLoad.Text) * 1000
+        TandemLiftInterface.Instance.InTandemLift = planning.TandemLiftRequired And planning.OldStyleTandemLift
+    End Sub
+
     Private Sub btnAdditionalInfo_Click(sender As Object, e As EventArgs) Handles btnAdditionalInfo.Click
         ' Exactly one of pnlArcs and pnlinfo is visible, and the flag records which one.
         If planning.infoshown = True Then

@@ -242,6 +242,35 @@ Partial Public Class Form1
     End Structure
 
 
+    ' Ticks of AdvancedTimer since the advanced options were shown.
+    Private AdvancedCountdown As Integer
+
+    ''' <summary>
+    ''' Shows an empty passcode box; the advanced options show only when the passcode is typed.
+    ''' </summary>
+    Private Sub lblConfigMachine_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblConfigMachine.Click
+        AdvPassword.Text = ""
+        AdvPassword.Visible = True
+        AdvPassword.Focus()
+    End Sub
+
+    ''' <summary>
+    ''' The passcode is dwPassword (Module2.2.vb); other text shows nothing. The advanced options
+    ''' take the place of the view machine, info and max height buttons until AdvancedTimer_Tick.
+    ''' </summary>
+    Private Sub AdvPassword_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AdvPassword.TextChanged
+        If AdvPassword.Text <> CStr(dwPassword) Then Exit Sub
+        chkCantGradInter.Visible = True
+        chkRadMethod.Visible = True
+        btnSave.Visible = True
+        btnViewMachine.Visible = False
+        btnAdditionalInfo.Visible = False
+        BtnGetMaxHeight.Visible = False
+        codeentered = 1
+        AdvancedCountdown = 0
+        AdvancedTimer.Start()
+    End Sub
+
     ''' <summary>
     ''' The advanced options hide after 20 ticks, so the timeout is 20 times the timer interval.
     ''' </summary>

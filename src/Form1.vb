@@ -149,13 +149,6 @@ Partial Public Class Form1
     End Function
 
     ''' <summary>
-    ''' None of the parameters are strings, so Unicode has no effect on marshalling here. A False
-    ''' return means nothing was copied. Both device contexts must stay valid until the call
-    ''' returns, and dwRop selects how source and destination pixels combine.
-    ''' </summary>
-    Private Declare Unicode Function BitBlt Lib "gdi32.DLL" (ByVal hdcDest As IntPtr, ByVal nXDest As Integer, ByVal nYDest As Integer, ByVal nWidth As Integer, ByVal nHeight As Integer, ByVal hdcSrc As IntPtr, ByVal nXSrc As Integer, ByVal nYSrc As Integer, ByVal dwRop As Integer) As Boolean
-
-    ''' <summary>
     ''' No SetLastError here, so GetLastWin32Error says nothing about this call. The hdc must be
     ''' valid for the call and released by whoever obtained it. The result is only meaningful for a
     ''' valid index such as the two DESKTOP constants.

@@ -23,19 +23,4 @@ Partial Public Class Form1
     Private RightWallHit, LeftWallHit, WallSetTooClose, LiftingOverTheFront As Boolean
     Private SlewAngleToShow As Integer
 
-    ' issue 6 (tandem)
-    Private Sub SetupTargetLoad() : End Sub
-    Private Enum TernaryRasterOperations : SRCCOPY : End Enum
-
-    ' issue 7 (advanced)
-    Private AdvancedCountdown As Integer
-
 End Class
-
-Partial Module planning
-    ' issue 6
-    Public OldStyleTandemLift, TandemLiftRequired, infoshown As Boolean
-End Module
-
-' issue 7
-Public Class _4BoomCalcOptions : Inherits Form : End Class

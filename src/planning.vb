@@ -9,6 +9,11 @@ Module planning
     Public plannercode As String
     Public codeentered As Integer
     Public cop008shown As Integer
+    'tandem lift: TandemLiftRequired for either tandem method, OldStyleTandemLift for the 66% duty
+    Public TandemLiftRequired As Boolean
+    Public OldStyleTandemLift As Boolean
+    'True while pnlinfo shows in place of pnlArcs
+    Public infoshown As Boolean
     Public cop008copied As Integer
     'copy for cop008
     Public targetloadforplanner As Decimal
