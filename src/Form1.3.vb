@@ -592,7 +592,7 @@ Partial Public Class Form1
         Dim MyImage As New Bitmap(Me.Width, Me.Height)
         Me.DrawToBitmap(MyImage, New Rectangle(0, 0, MyImage.Width, MyImage.Height))
 
-        Clipboard.SetDataObject(MyImage)
+        Clipboard.SetImage(MyImage)
 
         frmMsg.Show("Window has been saved to clipboard and is available to paste to your report", vbOKOnly, 10000, "Ok", "Cancel")
 
