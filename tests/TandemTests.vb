@@ -1,0 +1,135 @@
+' Single or tandem lift on Form1 (Form1.4.vb), the COP008 target-load calculator (Cop008.vb) and
+' the target load that the lift search takes from them (SetupTargetLoad).
+<Collection("Program")>
+Public Class TandemTests
+
+    ''' <summary>A mouse click on a lift-type button, as the user makes it: checked, then MouseClick.</summary>
+    Private Shared Sub ClickLiftType(ByVal btn As RadioButton)
+        btn.Checked = True
+        GetType(Control).GetMethod("OnMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(btn, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+    End Sub
+
+    ''' <summary>Starts the program and chooses tandem, not wireless, COP0008: the calculator opens.</summary>
+    Private Shared Function StartWithCop008() As StartedProgram
+        cop008shown = 0
+        Dim p As New StartedProgram(replies:={DialogResult.No, DialogResult.Yes})
+        ClickLiftType(p.Form.btntandem)
+        Return p
+    End Function
+
+    Private Shared Function OpenCop008() As COP008
+        Return Application.OpenForms.OfType(Of COP008)().SingleOrDefault()
+    End Function
+
+    Private Shared Sub CloseCop008()
+        For Each f In Application.OpenForms.OfType(Of COP008)().ToList()
+            f.Close()
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub TandemNotWirelessWithCop0008OpensCop008AndLocksLiftType()
+        Using p = StartWithCop008()
+            Try
+                Assert.NotNull(OpenCop008())
+                Assert.True(OpenCop008().Visible)
+                Assert.False(p.Form.btnsingle.Enabled)
+                Assert.False(p.Form.btntandem.Enabled)
+                Assert.True(TandemLiftRequired)
+                Assert.False(OldStyleTandemLift)
+            Finally
+                CloseCop008()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EvenLoadPutsItsTargetLoadInThePickLoad()
+        Using p = StartWithCop008()
+            Try
+                Dim cop = OpenCop008()
+                cop.loadkg.Text = "10"
+                cop.attach.Text = "2"
+                cop.btnCalc.PerformClick()
+                Assert.Equal("9.00", p.Form.txtPickLoad.Text)
+            Finally
+                CloseCop008()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub UnevenLoadTakesOneAndAHalfTimesTheLargerShare()
+        Using p = StartWithCop008()
+            Try
+                Dim cop = OpenCop008()
+                cop.uneven.Checked = True
+                cop.load1.Text = "4"
+                cop.load2.Text = "8"
+                cop.btnCalc.PerformClick()
+                Assert.Equal("12.00", p.Form.txtPickLoad.Text)
+            Finally
+                CloseCop008()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EmptyLoadIsRefused()
+        Using p = StartWithCop008()
+            Try
+                Dim cop = OpenCop008()
+                Dim before = p.Form.txtPickLoad.Text
+                cop.attach.Text = "2"
+                cop.btnCalc.PerformClick()
+                Assert.Contains("Please enter a load to be lifted", p.Answers.Seen)
+                Assert.Equal(before, p.Form.txtPickLoad.Text)
+                Assert.False(cop.btnClipImage.Enabled)
+            Finally
+                CloseCop008()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ExitFreesTheLiftTypeAndOffersTheCalculatorAgain()
+        Using p = StartWithCop008()
+            Try
+                OpenCop008().BtnExit.PerformClick()
+                Assert.Null(OpenCop008())
+                Assert.True(p.Form.btnsingle.Enabled)
+                Assert.True(p.Form.btntandem.Enabled)
+                Assert.True(p.Form.btncop008.Visible)
+            Finally
+                CloseCop008()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CopyImageLeavesAPictureOnTheClipboard()
+        Using p = StartWithCop008()
+            Try
+                Dim cop = OpenCop008()
+                cop.loadkg.Text = "10"
+                cop.attach.Text = "2"
+                cop.btnCalc.PerformClick()
+                Clipboard.Clear()
+                cop.btnClipImage.PerformClick()
+                Assert.True(Clipboard.ContainsImage())
+            Finally
+                CloseCop008()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Form1CopyImageLeavesAPictureOnTheClipboard()
+        Using p As New StartedProgram()
+            Clipboard.Clear()
+            p.Form.btnClipImage.PerformClick()
+            Assert.True(Clipboard.ContainsImage())
+        End Using
+    End Sub
+
+End Class
