@@ -110,10 +110,11 @@ Partial Public Class Form1
         If AnalogInputChannels(1).IsAllocated Then AnalogInputChannels(1).UnfilteredCalibratedValue = If(chkExt.Checked And Not radJib.Checked, Val(txtExtension.Text), 0)
         If AnalogInputChannels(3).IsAllocated Then AnalogInputChannels(3).UnfilteredCalibratedValue = If(chkExt.Checked And radJib.Checked, Val(txtExtension.Text), 0)
 
-        ' Counterweight out moves it back by the extension (the tables are chosen in InitialiseCalculation)
+        ' Counterweight out (the tables are chosen in InitialiseCalculation); a switched counterweight
+        ' moves back to its extended position as the alternate tables are read
         dwCwtIn = If(chkCwtOut.Checked, 0, 1)
         dwCWtBits = If(chkCwtOut.Checked, 1, 0)
-        dblCWtPos = If(chkCwtOut.Checked, dblXcw - dblXcwExt, 0)
+        dblCWtPos = If(chkCwtOut.Checked And dwCwtOpt = 2, dblXcw - dblXcwExt, 0)
 
         dwCantGradInter = -CInt(chkCantGradInter.Checked)
         dwRadMethod = -CInt(chkRadMethod.Checked)
@@ -404,6 +405,7 @@ Partial Public Class Form1
         Dim rr As Integer = Math.Min(cx, cy) - 30
         Dim scale As Double = rr / Math.Max(radiusMax, 1)
         Dim s As Integer
+        If rr <= 0 Then Exit Sub
         picBox = New Rectangle(cx - rr - 12, cy - rr - 12, 2 * rr + 24, 2 * rr + 24)
         For s = 0 To 359
             If liftPlanned(s) Then gr.FillPie(ArcFillCream, picBox, s - 90, 1)

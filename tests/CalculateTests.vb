@@ -1,0 +1,148 @@
+' Calculate (btnCalc_Click, Form1.3.vb) and the lift search behind it (Form1.Calculate.vb), on the
+' machine of the shipped data files, through Form1 as the program starts it.
+<Collection("Program")>
+Public Class CalculateTests
+
+    ''' <summary>Types the lift into the form as a user does and presses Calculate.</summary>
+    Private Shared Sub Calculate(f As Form1, load As String, radius As String, height As String, Optional slewMin As String = Nothing, Optional slewMax As String = Nothing)
+        f.txtPickLoad.Text = load
+        f.txtMinLiftRadius.Text = radius
+        f.txtMaxLiftRadius.Text = radius
+        f.txtHeightMin.Text = height
+        f.txtHeightMax.Text = height
+        If slewMin IsNot Nothing Then f.txtSlewMin.Text = slewMin
+        If slewMax IsNot Nothing Then f.txtSlewMax.Text = slewMax
+        f.btnCalc.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub LiftInReachShowsCapacityPercentageArcsAndReport()
+        Using p As New StartedProgram()
+            Dim f = p.Form
+            Calculate(f, "1.00", "5.00", "2.00", "0", "90")
+            Assert.Matches("^\d+\.\d\d$", f.lblRat.Text)
+            Assert.Matches("^\d+%$", f.lblLiftOk.Text)
+            Assert.Contains(f.lblLiftOk.BackColor, {Color.LimeGreen, Color.Orange})
+            Assert.Equal("LIFT OK AT", f.Label70.Text)
+            Assert.True(f.Label70.Visible)
+            Assert.Contains("Safe arc", f.lblArcTop.Text & f.lblArcBot.Text)
+            Assert.Contains("Rated Min. Capacity " & f.lblRat.Text & " t", txtResult1)
+            Assert.Contains("Min available capacity in lift range " & f.lblRat.Text, f.txtinfo.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub HeavierLoadOnTheSameLiftIsNotOk()
+        Using p As New StartedProgram()
+            Dim f = p.Form
+            Calculate(f, "9.00", "5.00", "2.00", "0", "90")
+            Assert.Equal("Out of Capacity", f.LblNotOk.Text)
+            Assert.True(f.LblNotOk.Visible)
+            Assert.Equal("−−%", f.lblLiftOk.Text)
+            Assert.True(f.Label20.Visible)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RadiusPastTheMachinesReachSaysPastMaxReach()
+        Using p As New StartedProgram()
+            Dim f = p.Form
+            Calculate(f, "1.00", "20.00", "2.00")
+            Assert.Equal("Past Max Reach", f.LblNotOk.Text)
+            Assert.Contains(p.Answers.Seen, Function(m) m.StartsWith("Max Lift Radius exceeds machines reach of"))
+            Assert.Equal("-.--", f.lblRat.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EmptyOrNonNumericRadiusOrHeightIsRefused()
+        Using p As New StartedProgram()
+            Dim f = p.Form
+            f.txtMaxLiftRadius.Focus()
+            f.txtMaxLiftRadius.Text = ""
+            f.btnCalc.Focus()
+            f.txtHeightMax.Focus()
+            f.txtHeightMax.Text = "two"
+            f.btnCalc.Focus()
+            Assert.Contains("Invalid Maximum Radius Value", p.Answers.Seen)
+            Assert.Contains("Invalid Maximum Height Value", p.Answers.Seen)
+            Assert.True(f.txtHeightMax.Focused)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SlewRangeButtonsChangeTheRangeTheNextCalculateUses()
+        Using p As New StartedProgram()
+            Dim f = p.Form
+            f.btnToggleSlewRange.PerformClick()
+            Calculate(f, "1.00", "5.00", "2.00")
+            Assert.Equal({315, 45}, {dwSlewMin, dwSlewMax})
+            Assert.True(Val(f.txtSlew.Text) >= 315 Or Val(f.txtSlew.Text) <= 45)
+            f.btnFullCircle.PerformClick()
+            Calculate(f, "1.00", "5.00", "2.00")
+            Assert.Equal({0, 360}, {dwSlewMin, dwSlewMax})
+            Assert.Contains(f.lblArcTop.Text, {" Full circle is safe", " No safe arcs found"})
+            f.btnFullCircle.PerformClick()
+            Calculate(f, "1.00", "5.00", "2.00")
+            Assert.Equal({135, 225}, {dwSlewMin, dwSlewMax})
+        End Using
+    End Sub
+
+    ' Reach: the posture kept for the lowest capacity puts the lift point on the lift asked for,
+    ' inside the arm's limits; a height above the arm's reach at that radius is out of reach.
+    <Fact>
+    Public Sub LiftPointIsPutOnTheLiftAskedForAndOutOfReachIsSaid()
+        Using p As New StartedProgram()
+            Dim f = p.Form
+            Calculate(f, "1.00", "6.00", "1.50", "0", "90")
+            With f.dataFoundAtLowestCapacity
+                SetAGlobs(.stub, .fore, .dipp)
+            End With
+            DoArm()
+            Assert.InRange(dblRadiusHook, 5980, 6020)
+            Assert.InRange(dblHeightHook, 1480, 1520)
+            Assert.InRange(dblFPreBoomA, dblStubMin, dblStubMax)
+            Assert.InRange(IncludedAngles(1), dblForeMin, dblForeMax)
+            Assert.InRange(IncludedAngles(2), dblDipperMin, dblDipperMax)
+
+            Calculate(f, "1.00", "5.00", "9.50", "0", "90")
+            Assert.Equal(Messages.dsOutOfReach, f.LblNotOk.Text)
+            Assert.Equal("-.--", f.lblRat.Text)
+        End Using
+    End Sub
+
+    ' Tipping capacity: less further out, and less over the side than over the end.
+    <Fact>
+    Public Sub CapacityFallsWithRadiusAndOverTheSide()
+        Using p As New StartedProgram()
+            Dim f = p.Form
+            Calculate(f, "1.00", "4.00", "1.00", "80", "100")
+            Dim near = Val(f.lblRat.Text)
+            Calculate(f, "1.00", "7.00", "1.00", "80", "100")
+            Dim far = Val(f.lblRat.Text)
+            Calculate(f, "1.00", "7.00", "1.00", "170", "190")
+            Dim overEnd = Val(f.lblRat.Text)
+            Assert.True(near > far, near & " at 4 m, " & far & " at 7 m")
+            Assert.True(overEnd > far, overEnd & " over the end, " & far & " over the side")
+            Assert.InRange(Val(f.txtSlew.Text), 170, 190)
+        End Using
+    End Sub
+
+    ' Backwards stability: with the cant down, slewing round the high side lowers the stub, and
+    ' where no lower posture reaches the lift that part of the range is lost; with the cant up it is not.
+    <Fact>
+    Public Sub BackwardsStabilityCutsFollowTheCant()
+        Using p As New StartedProgram()
+            Dim f = p.Form
+            f.btnCantDn.Checked = True
+            Calculate(f, "1.00", "5.00", "2.00", "240", "300")
+            Assert.Equal("YES", f.lblBackRestrict.Text)
+            Assert.Contains(bsslewmin + 180 & "° to " & bsslewmax + 180 & "°", f.Label14.Text)
+            Assert.DoesNotContain("from 240° clockwise to 300°", f.txtSafeArcs.Text)
+            f.btnCantUp.Checked = True
+            Calculate(f, "1.00", "5.00", "2.00", "240", "300")
+            Assert.Equal("NO", f.lblBackRestrict.Text)
+        End Using
+    End Sub
+
+End Class
