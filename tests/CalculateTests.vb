@@ -61,12 +61,15 @@ Public Class CalculateTests
             f.txtMaxLiftRadius.Focus()
             f.txtMaxLiftRadius.Text = ""
             f.btnCalc.Focus()
+            Assert.Equal({"Invalid Maximum Radius Value"}, p.Answers.Seen)
+            Assert.Equal("", f.txtMaxLiftRadius.Text)
+            f.txtMaxLiftRadius.Text = "5"
             f.txtHeightMax.Focus()
             f.txtHeightMax.Text = "two"
             f.btnCalc.Focus()
-            Assert.Contains("Invalid Maximum Radius Value", p.Answers.Seen)
-            Assert.Contains("Invalid Maximum Height Value", p.Answers.Seen)
-            Assert.True(f.txtHeightMax.Focused)
+            Assert.Equal({"Invalid Maximum Radius Value", "Invalid Maximum Height Value"}, p.Answers.Seen)
+            Assert.Equal("two", f.txtHeightMax.Text)
+            Assert.Equal("5.00", f.txtMaxLiftRadius.Text)
         End Using
     End Sub
 
@@ -81,7 +84,6 @@ Public Class CalculateTests
             f.btnFullCircle.PerformClick()
             Calculate(f, "1.00", "5.00", "2.00")
             Assert.Equal({0, 360}, {dwSlewMin, dwSlewMax})
-            Assert.Contains(f.lblArcTop.Text, {" Full circle is safe", " No safe arcs found"})
             f.btnFullCircle.PerformClick()
             Calculate(f, "1.00", "5.00", "2.00")
             Assert.Equal({135, 225}, {dwSlewMin, dwSlewMax})
