@@ -23,6 +23,9 @@ Partial Public Class Form1
         DataFileRead()
         SettingsFileRead()
         UserFileRead()
+        ' The advanced options show the user.dat settings that getCircumstances takes from them.
+        chkCantGradInter.Checked = (dwCantGradInter = 1)
+        chkRadMethod.Checked = (dwRadMethod = 1)
         LangFileRead()
         LblMachine.Text = strMake
         LblModel.Text = strModel
@@ -135,6 +138,9 @@ Partial Public Class Form1
         End If
     End Sub
     Private Sub save_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSave.Click
+        ' The advanced options are saved as they show.
+        dwCantGradInter = -CInt(chkCantGradInter.Checked)
+        dwRadMethod = -CInt(chkRadMethod.Checked)
         UserFileSave()
     End Sub
     ''' <summary>

@@ -64,19 +64,19 @@ Public Class AdvancedTests
         Dim sumsFile = IO.Path.Combine(folder, "checksums.dat")
         Dim original = File.ReadAllBytes(userFile)
         Dim hadSums = File.Exists(sumsFile)
+        Dim changed As Boolean
         Try
             Using p As New StartedProgram()
                 ClickOn(p.Form.lblConfigMachine)
                 p.Form.AdvPassword.Text = CStr(dwPassword)
                 File.Delete(userFile)
-                dwRadMethod = 1 - dwRadMethod
+                changed = Not p.Form.chkRadMethod.Checked
+                p.Form.chkRadMethod.Checked = changed
                 p.Form.btnSave.PerformClick()
                 Assert.True(File.Exists(userFile))
             End Using
-            Dim saved = dwRadMethod
-            dwRadMethod = 1 - saved
             Using p As New StartedProgram()
-                Assert.Equal(saved, dwRadMethod)
+                Assert.Equal(changed, p.Form.chkRadMethod.Checked)
             End Using
         Finally
             File.WriteAllBytes(userFile, original)
