@@ -106,6 +106,33 @@ Public Class TandemTests
         End Using
     End Sub
 
+    ''' <summary>Types a lift of the given load at 5 m radius, 2 m height, slew 0-90 and presses Calculate.</summary>
+    Private Shared Sub Calculate(ByVal f As Form1, ByVal load As String)
+        f.txtPickLoad.Text = load
+        f.txtMinLiftRadius.Text = "5.00"
+        f.txtMaxLiftRadius.Text = "5.00"
+        f.txtHeightMin.Text = "2.00"
+        f.txtHeightMax.Text = "2.00"
+        f.txtSlewMin.Text = "0"
+        f.txtSlewMax.Text = "90"
+        f.btnCalc.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub SixtySixPercentDutyFailsALoadThatASingleLiftCarries()
+        Using p As New StartedProgram()
+            Calculate(p.Form, "1.20")
+            Assert.Equal(Color.LimeGreen, p.Form.lblLiftOk.BackColor)
+        End Using
+        Using p As New StartedProgram(replies:={DialogResult.No, DialogResult.No})
+            ClickLiftType(p.Form.btntandem)
+            Assert.True(OldStyleTandemLift)
+            Calculate(p.Form, "1.20")
+            Assert.True(p.Form.LblNotOk.Visible)
+            Assert.Equal("Out of Capacity", p.Form.LblNotOk.Text)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub CopyImageLeavesAPictureOnTheClipboard()
         Using p = StartWithCop008()
