@@ -199,8 +199,8 @@ Partial Public Class Form1
                 If ((dwHookConfig And 2) = 2 And dwAltDipFit = 0) Or ((dwHookConfig And 32) = 32 And dwAltDipFit = 1) Then cx = dblQhDb
             Case 3
                 ' The jib is taken in line with the dipper
-                vx = dblDb + dblAltDb + If(AnalogInputChannels(3).IsAllocated, AnalogInputChannels(3).UnfilteredCalibratedValue, 0)
-                vy = 0
+                vx = vx + dblAltDb + If(AnalogInputChannels(3).IsAllocated, AnalogInputChannels(3).UnfilteredCalibratedValue, 0)
+                vy = vy - dblAltStep
         End Select
         lv = Math.Sqrt(vx * vx + vy * vy)
         If dwRoadDuty = 1 Then
@@ -276,6 +276,7 @@ Partial Public Class Form1
         Dim doOtherSide As Boolean = doCalculationsForBothEndsOfMachine
         Dim hgt, rad As Double
         Dim allReached As Boolean
+        Dim reached As eLiftState
 
         dataFoundAtLowestCapacity = New DataAtLowestCapacity
         dataFoundAtLowestCapacity.capacity = 99999
@@ -295,8 +296,9 @@ Partial Public Class Form1
                 Do
                     rad = radiusMin
                     Do
-                        If DoRadHgt(rad, hgt) = eLiftState.enumReachable Then
-                            If liftWasCut Then liftCut(s) = True : BackwardsStabilityCutsActivated = True
+                        reached = DoRadHgt(rad, hgt)
+                        If liftWasCut Then liftCut(s) = True : BackwardsStabilityCutsActivated = True
+                        If reached = eLiftState.enumReachable Then
                             If TopFound < hgt Then TopFound = hgt
                             If TopHighest < dblHighest Then TopHighest = dblHighest
                             If hgt = dblHeightMin Then dataFoundAtLowestCapacity.canReachMinimumHeight = True
@@ -312,12 +314,11 @@ Partial Public Class Form1
                                     .grad = liftGrad
                                     .stub = dblFPreBoomA
                                     .fore = dblFForeBoomA
-                                    .dipp = dblFDipperA
+                                    .dipp = dblEitherDipperA
                                     .jib = dblFAltDipperA
                                 End With
                             End If
                         Else
-                            If liftWasCut Then liftCut(s) = True : BackwardsStabilityCutsActivated = True
                             allReached = False
                         End If
                         If rad >= radiusMax Then Exit Do
@@ -328,7 +329,7 @@ Partial Public Class Form1
                 Loop
                 Gn(s) = allReached And RatMin(s) >= TargetLoad
                 done = done + 1
-                ProgressBar1.Value = Math.Min(100, done * 100 \ Math.Max(total, 1))
+                ProgressBar1.Value = Math.Min(ProgressBar1.Maximum, CInt(done * CLng(ProgressBar1.Maximum) \ Math.Max(total, 1)))
             Next
 
             If Not doOtherSide Then Exit Do
@@ -465,7 +466,7 @@ Partial Public Class Form1
     Private Sub FindReachablePoints(ByVal slewAngle As Double, ByVal points As List(Of ReachableLiftPoint), ByVal fromTop As Boolean)
         Const STEP_MM As Double = 250
         Dim rad, hgt As Double
-        Dim reach As Double = dblXs + dblSb + dblFb + dblDb + dblAltDb
+        Dim reach As Double = Math.Ceiling((dblXs + dblSb + dblFb + dblDb + dblAltDb) / STEP_MM) * STEP_MM
         points.Clear()
         If cantAngles Is Nothing Then getCircumstances()
         dblSlewAngle = slewAngle
