@@ -35,6 +35,8 @@ Public Class CalculateTests
     Public Sub HeavierLoadOnTheSameLiftIsNotOk()
         Using p As New StartedProgram()
             Dim f = p.Form
+            Calculate(f, "1.00", "5.00", "2.00", "0", "90")
+            Assert.False(f.LblNotOk.Visible)
             Calculate(f, "9.00", "5.00", "2.00", "0", "90")
             Assert.Equal("Out of Capacity", f.LblNotOk.Text)
             Assert.True(f.LblNotOk.Visible)
