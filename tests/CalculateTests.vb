@@ -92,6 +92,32 @@ Public Class CalculateTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub PicturesShowTheResultBySlewAndTheRailCant()
+        Using p As New StartedProgram()
+            Dim f = p.Form
+            f.btnCantDn.Checked = True
+            Calculate(f, "1.00", "5.00", "2.00", "240", "300")
+            Dim pic = Snap(f.picResult)
+            Dim at = Function(slew As Double) pic.GetPixel(CInt(pic.Width / 2 + 100 * Math.Sin(slew * Math.PI / 180)), CInt(pic.Height / 2 - 100 * Math.Cos(slew * Math.PI / 180))).ToArgb()
+            Assert.Equal(Color.LimeGreen.ToArgb(), at(245))
+            Assert.Equal(Color.Orange.ToArgb(), at(270))
+            Assert.Equal(Color.White.ToArgb(), at(90))
+            Dim rail = Snap(f.picRailCant)
+            Dim railY = Function(x As Integer) Enumerable.Range(0, rail.Height).First(Function(y) rail.GetPixel(x, y).GetBrightness() < 0.5)
+            Assert.True(railY(80) > railY(20))
+            f.btnCantUp.Checked = True
+            rail = Snap(f.picRailCant)
+            Assert.True(railY(80) < railY(20))
+        End Using
+    End Sub
+
+    Private Shared Function Snap(c As Control) As Bitmap
+        Dim bmp As New Bitmap(c.Width, c.Height)
+        c.DrawToBitmap(bmp, New Rectangle(0, 0, c.Width, c.Height))
+        Return bmp
+    End Function
+
     ' Reach: the posture kept for the lowest capacity puts the lift point on the lift asked for,
     ' inside the arm's limits; a height above the arm's reach at that radius is out of reach.
     <Fact>
