@@ -44,6 +44,16 @@ Public Class TandemTests
     End Sub
 
     <Fact>
+    Public Sub WirelessTandemIsPlannedAsASingleLift()
+        Using p As New StartedProgram(replies:={DialogResult.Yes, DialogResult.OK})
+            ClickLiftType(p.Form.btntandem)
+            Assert.Contains(p.Answers.Seen, Function(m) m.StartsWith("Plan as a single lift."))
+            Assert.True(p.Form.btnsingle.Checked)
+            Assert.False(TandemLiftRequired Or OldStyleTandemLift)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub EvenLoadPutsItsTargetLoadInThePickLoad()
         Using p = StartWithCop008()
             Try
