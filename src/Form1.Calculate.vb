@@ -8,8 +8,8 @@ Partial Public Class Form1
     Private liftPlanned(359) As Boolean
     Private liftCut(359) As Boolean
     ' Cant and gradient angles (degrees) to try at each lift point: two when the direction is unspecified
-    Private cantAngles() As Double
-    Private gradAngles() As Double
+    Private cantAngles() As Double = {0}
+    Private gradAngles() As Double = {0}
     ' Left by DoRadHgt: a posture was dropped as backwards unstable; the cant and grad of the lowest capacity
     Private liftWasCut As Boolean
     Private liftCant As Double
@@ -468,7 +468,9 @@ Partial Public Class Form1
         Dim rad, hgt As Double
         Dim reach As Double = Math.Ceiling((dblXs + dblSb + dblFb + dblDb + dblAltDb) / STEP_MM) * STEP_MM
         points.Clear()
-        If cantAngles Is Nothing Then getCircumstances()
+        ' The machine as the form sets it, as a calculation starts
+        dwAltDipFit = If(radAltDip.Checked, 1, 0)
+        getCircumstances()
         dblSlewAngle = slewAngle
         dblSlewTarg = slewAngle
         For rad = 0 To reach Step STEP_MM

@@ -141,6 +141,25 @@ Public Class CalculateTests
         End Using
     End Sub
 
+    ' The load chart's points: at each radius the highest and lowest heights the search reaches.
+    <Fact>
+    Public Sub ReachablePointsAtASlewBoundTheLiftsThatCanBeMade()
+        Using p As New StartedProgram()
+            Dim f = p.Form
+            Dim highest As New List(Of ReachableLiftPoint), lowest As New List(Of ReachableLiftPoint)
+            Calculate(f, "1.00", "5.00", "2.00", "90", "90")
+            f.FindHighestReachablePointsAtSlewAngle(90, highest)
+            f.FindLowestReachablePointsAtSlewAngle(90, lowest)
+            Assert.Equal(highest.Select(Function(pt) pt.radius), lowest.Select(Function(pt) pt.radius))
+            Assert.All(highest.Zip(lowest, Function(h, l) h.height - l.height), Sub(d) Assert.True(d >= 0))
+            Dim at5 = highest.Single(Function(pt) pt.radius = 5)
+            Calculate(f, "1.00", "5.00", Format(at5.height, "0.00"), "90", "90")
+            Assert.Equal(Format(at5.rci, "0.00"), f.lblRat.Text)
+            Calculate(f, "1.00", "5.00", Format(at5.height + 0.25, "0.00"), "90", "90")
+            Assert.Equal(Messages.dsOutOfReach, f.LblNotOk.Text)
+        End Using
+    End Sub
+
     ' Tipping capacity: less further out, and less over the side than over the end.
     <Fact>
     Public Sub CapacityFallsWithRadiusAndOverTheSide()
