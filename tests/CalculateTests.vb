@@ -160,7 +160,8 @@ Public Class CalculateTests
         End Using
     End Sub
 
-    ' Tipping capacity: less further out, and less over the side than over the end.
+    ' Tipping capacity: less further out, less over the side than over the end, more with the
+    ' counterweight out (the alternate tables).
     <Fact>
     Public Sub CapacityFallsWithRadiusAndOverTheSide()
         Using p As New StartedProgram()
@@ -174,6 +175,10 @@ Public Class CalculateTests
             Assert.True(near > far, near & " at 4 m, " & far & " at 7 m")
             Assert.True(overEnd > far, overEnd & " over the end, " & far & " over the side")
             Assert.InRange(Val(f.txtSlew.Text), 170, 190)
+            f.chkCwtOut.Checked = True
+            Calculate(f, "1.00", "7.00", "1.00", "80", "100")
+            Assert.True(Val(f.lblRat.Text) > far, f.lblRat.Text & " with the counterweight out, " & far & " in")
+            Assert.Contains("Counterweight Extended", f.txtinfo.Text)
         End Using
     End Sub
 
