@@ -17,12 +17,6 @@ Partial Public Class Form1
     Public Sub FindHighestReachablePointsAtSlewAngle(ByVal s As Double, ByVal l As List(Of ReachableLiftPoint)) : End Sub
     Public Sub FindLowestReachablePointsAtSlewAngle(ByVal s As Double, ByVal l As List(Of ReachableLiftPoint)) : End Sub
 
-    ' issue 5 (walls)
-    Private Sub DistanceToCentreLineCalcs() : End Sub
-    Private Sub DoCounterweightCheck() : End Sub
-    Private RightWallHit, LeftWallHit, WallSetTooClose, LiftingOverTheFront As Boolean
-    Private SlewAngleToShow As Integer
-
     ' issue 6 (tandem)
     Private Sub SetupTargetLoad() : End Sub
     Private Enum TernaryRasterOperations : SRCCOPY : End Enum
