@@ -1,6 +1,7 @@
 Module planning
     Public Const SWVERSION_PLANNER As String = "v9.45"
-    Public path As String
+    ' The program's folder, where the user guide ships.
+    Public path As String = AppDomain.CurrentDomain.BaseDirectory
     Public checksumpath As String
     Public startupcheck As Long
     Public dwCSumplanFl As Integer
