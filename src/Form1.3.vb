@@ -531,6 +531,12 @@ Partial Public Class Form1
             ' Start the help file with its associated reader
             helpProcess = New Process()
             helpProcess.StartInfo.FileName = helpFileName
+            ' Mono's shell open of a document reaches no reader on Linux: there the desktop's opener,
+            ' xdg-open, is started with the file.
+            If Environment.OSVersion.Platform = PlatformID.Unix Then
+                helpProcess.StartInfo.Arguments = """" & helpFileName & """"
+                helpProcess.StartInfo.FileName = "xdg-open"
+            End If
             helpProcess.StartInfo.WindowStyle = ProcessWindowStyle.Normal
             ' Without EnableRaisingEvents the Exited handler is never called, and helpProcess
             ' would never be cleared.

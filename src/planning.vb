@@ -1,7 +1,7 @@
 Module planning
     Public Const SWVERSION_PLANNER As String = "v9.45"
     ' The program's folder, where the user guide ships.
-    Public path As String = AppDomain.CurrentDomain.BaseDirectory
+    Public path As String = IO.Path.GetFullPath(AppDomain.CurrentDomain.BaseDirectory & IO.Path.DirectorySeparatorChar)
     Public checksumpath As String
     Public startupcheck As Long
     Public dwCSumplanFl As Integer
