@@ -8,8 +8,8 @@ Partial Public Class Form1
     Private liftPlanned(359) As Boolean
     Private liftCut(359) As Boolean
     ' Cant and gradient angles (degrees) to try at each lift point: two when the direction is unspecified
-    Private cantAngles() As Double
-    Private gradAngles() As Double
+    Private cantAngles() As Double = {0}
+    Private gradAngles() As Double = {0}
     ' Left by DoRadHgt: a posture was dropped as backwards unstable; the cant and grad of the lowest capacity
     Private liftWasCut As Boolean
     Private liftCant As Double
@@ -110,10 +110,11 @@ Partial Public Class Form1
         If AnalogInputChannels(1).IsAllocated Then AnalogInputChannels(1).UnfilteredCalibratedValue = If(chkExt.Checked And Not radJib.Checked, Val(txtExtension.Text), 0)
         If AnalogInputChannels(3).IsAllocated Then AnalogInputChannels(3).UnfilteredCalibratedValue = If(chkExt.Checked And radJib.Checked, Val(txtExtension.Text), 0)
 
-        ' Counterweight out moves it back by the extension (the tables are chosen in InitialiseCalculation)
+        ' Counterweight out (the tables are chosen in InitialiseCalculation); a switched counterweight
+        ' moves back to its extended position as the alternate tables are read
         dwCwtIn = If(chkCwtOut.Checked, 0, 1)
         dwCWtBits = If(chkCwtOut.Checked, 1, 0)
-        dblCWtPos = If(chkCwtOut.Checked, dblXcw - dblXcwExt, 0)
+        dblCWtPos = If(chkCwtOut.Checked And dwCwtOpt = 2, dblXcw - dblXcwExt, 0)
 
         dwCantGradInter = -CInt(chkCantGradInter.Checked)
         dwRadMethod = -CInt(chkRadMethod.Checked)
@@ -198,8 +199,8 @@ Partial Public Class Form1
                 If ((dwHookConfig And 2) = 2 And dwAltDipFit = 0) Or ((dwHookConfig And 32) = 32 And dwAltDipFit = 1) Then cx = dblQhDb
             Case 3
                 ' The jib is taken in line with the dipper
-                vx = dblDb + dblAltDb + If(AnalogInputChannels(3).IsAllocated, AnalogInputChannels(3).UnfilteredCalibratedValue, 0)
-                vy = 0
+                vx = vx + dblAltDb + If(AnalogInputChannels(3).IsAllocated, AnalogInputChannels(3).UnfilteredCalibratedValue, 0)
+                vy = vy - dblAltStep
         End Select
         lv = Math.Sqrt(vx * vx + vy * vy)
         If dwRoadDuty = 1 Then
@@ -275,6 +276,7 @@ Partial Public Class Form1
         Dim doOtherSide As Boolean = doCalculationsForBothEndsOfMachine
         Dim hgt, rad As Double
         Dim allReached As Boolean
+        Dim reached As eLiftState
 
         dataFoundAtLowestCapacity = New DataAtLowestCapacity
         dataFoundAtLowestCapacity.capacity = 99999
@@ -294,8 +296,9 @@ Partial Public Class Form1
                 Do
                     rad = radiusMin
                     Do
-                        If DoRadHgt(rad, hgt) = eLiftState.enumReachable Then
-                            If liftWasCut Then liftCut(s) = True : BackwardsStabilityCutsActivated = True
+                        reached = DoRadHgt(rad, hgt)
+                        If liftWasCut Then liftCut(s) = True : BackwardsStabilityCutsActivated = True
+                        If reached = eLiftState.enumReachable Then
                             If TopFound < hgt Then TopFound = hgt
                             If TopHighest < dblHighest Then TopHighest = dblHighest
                             If hgt = dblHeightMin Then dataFoundAtLowestCapacity.canReachMinimumHeight = True
@@ -311,12 +314,11 @@ Partial Public Class Form1
                                     .grad = liftGrad
                                     .stub = dblFPreBoomA
                                     .fore = dblFForeBoomA
-                                    .dipp = dblFDipperA
+                                    .dipp = dblEitherDipperA
                                     .jib = dblFAltDipperA
                                 End With
                             End If
                         Else
-                            If liftWasCut Then liftCut(s) = True : BackwardsStabilityCutsActivated = True
                             allReached = False
                         End If
                         If rad >= radiusMax Then Exit Do
@@ -327,7 +329,7 @@ Partial Public Class Form1
                 Loop
                 Gn(s) = allReached And RatMin(s) >= TargetLoad
                 done = done + 1
-                ProgressBar1.Value = Math.Min(100, done * 100 \ Math.Max(total, 1))
+                ProgressBar1.Value = Math.Min(ProgressBar1.Maximum, CInt(done * CLng(ProgressBar1.Maximum) \ Math.Max(total, 1)))
             Next
 
             If Not doOtherSide Then Exit Do
@@ -404,6 +406,7 @@ Partial Public Class Form1
         Dim rr As Integer = Math.Min(cx, cy) - 30
         Dim scale As Double = rr / Math.Max(radiusMax, 1)
         Dim s As Integer
+        If rr <= 0 Then Exit Sub
         picBox = New Rectangle(cx - rr - 12, cy - rr - 12, 2 * rr + 24, 2 * rr + 24)
         For s = 0 To 359
             If liftPlanned(s) Then gr.FillPie(ArcFillCream, picBox, s - 90, 1)
@@ -463,9 +466,11 @@ Partial Public Class Form1
     Private Sub FindReachablePoints(ByVal slewAngle As Double, ByVal points As List(Of ReachableLiftPoint), ByVal fromTop As Boolean)
         Const STEP_MM As Double = 250
         Dim rad, hgt As Double
-        Dim reach As Double = dblXs + dblSb + dblFb + dblDb + dblAltDb
+        Dim reach As Double = Math.Ceiling((dblXs + dblSb + dblFb + dblDb + dblAltDb) / STEP_MM) * STEP_MM
         points.Clear()
-        If cantAngles Is Nothing Then getCircumstances()
+        ' The machine as the form sets it, as a calculation starts
+        dwAltDipFit = If(radAltDip.Checked, 1, 0)
+        getCircumstances()
         dblSlewAngle = slewAngle
         dblSlewTarg = slewAngle
         For rad = 0 To reach Step STEP_MM
