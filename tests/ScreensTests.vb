@@ -196,6 +196,33 @@ Public Class ScreensTests
     End Sub
 
     <Fact>
+    Public Sub CBstabSettingsShowsItsSettingsOverForm1AndReadsTheValuesOfBackingCsv()
+        Dim rows = File.ReadAllLines(IO.Path.Combine(strDir, "BACKING.CSV")).Where(Function(l) Not l.StartsWith("'") AndAlso l.Contains(",")).ToList()
+        Dim second = rows(1).Split(","c)
+        Using p As New StartedProgram(), settings As New CBstabSettings()
+            settings.Show()
+            For i = 1 To 10
+                Application.DoEvents()
+                Threading.Thread.Sleep(10)
+            Next
+            Assert.Equal(p.Form.Location, settings.Location)
+            Assert.Equal(Format(dwBStabDutyPerCent, "0") & "%", settings.lblCBMinimum.Text)
+            Assert.False(settings.chkCalcBStab.Checked)
+            BackingCRl(0, 0, 1) = New BackingCS
+            ' Ticking the box switches the calculation on and reads the backing table.
+            GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(settings.chkCalcBStab, {EventArgs.Empty})
+            Try
+                Assert.Equal(1, dwCalcBStabEn)
+                Assert.Equal(Val(second(1)), BackingCRl(0, 0, 1).Stub)
+                Assert.Equal(Val(second(4)), BackingCRl(0, 0, 1).Slew)
+                Assert.Equal(Val(second(7)), BackingCRl(0, 0, 1).r)
+            Finally
+                dwCalcBStabEn = 0
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SystemErrorsListsAnErrorThatReportSystemErrorsRecorded()
         Using p As New StartedProgram(), errors As New SystemErrors()
             ReportSystemErrors.ReportSystemError("screens test fault")
