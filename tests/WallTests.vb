@@ -21,9 +21,12 @@ Public Class WallTests
         form.btnCalc.PerformClick()
     End Sub
 
+    ' The lift at 5.00 m only: closer in, the load stands inside the tipping lines, where the
+    ' shipped machine (user.dat's line method) rates 0 t, so the lowest capacity lies at radius 0.
     <Fact>
     Public Sub LeftWallFarEnoughCalculatesAndReportsTheDistanceToTheCentreLine()
         Using program As New StartedProgram()
+            program.Form.txtMinLiftRadius.Text = "5.00"
             CalculateWithWall(program.Form, True, "3.00", "135")
             Assert.True(CalculationDone)
             Assert.NotEqual("Wall Hit By CW", program.Form.LblNotOk.Text)
