@@ -31,15 +31,17 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Runs once. StartupForm shows the startup text and makes the planner checks, which may close
-    ''' this form; otherwise the form offers the machine's options and is enabled.
+    ''' Runs once, with the files read. StartupForm shows the startup text and makes the planner
+    ''' checks as it loads; they may close this form, which must then be enabled and have no modal
+    ''' form over it (Mono ignores closing it otherwise). Past the checks the form offers the
+    ''' machine's options.
     ''' </summary>
     Private Sub PowerUpTimer_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles PowerUpTimer.Tick
         PowerUpTimer.Stop()
-        StartupForm.ShowDialog()
+        Me.Enabled = True
+        StartupForm.Show()
         If IsDisposed Then Exit Sub
         setValidOptions()
-        Me.Enabled = True
     End Sub
 
     ''' <summary>

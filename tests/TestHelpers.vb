@@ -59,11 +59,11 @@ End Class
 
 ''' <summary>
 ''' Starts the program as My.MyApplication does: the default instance of Form1 is shown and the
-''' message pump runs its start (Load, PowerUpTimer) until the form is enabled or has closed.
-''' Behind the startup check, unless told not to, it writes planner.dat with Form1's own writer for
-''' the startup text as StartupForm counts it. StartupForm is closed with its OK button once it
-''' shows (its text is kept); Msg boxes are answered in turn by Answers. Dispose closes the form
-''' and removes the planner.dat it wrote.
+''' message pump runs its start (Load, PowerUpTimer, StartupForm) until the startup text has been
+''' closed with the form enabled, or the form has closed.
+''' Unless told not to, it starts behind the startup check (WritePlanner). StartupForm is closed
+''' with its OK button once it shows (its text is kept); Msg boxes are answered in turn by Answers.
+''' Dispose closes the form and removes the planner.dat it wrote.
 ''' </summary>
 Public Class StartedProgram
     Implements IDisposable
@@ -74,31 +74,45 @@ Public Class StartedProgram
     Private WithEvents poll As New Timer With {.Interval = 50}
 
     Public Sub New(Optional ByVal behindCheck As Boolean = True, Optional ByVal typed As String = Nothing, Optional ByVal replies As DialogResult() = Nothing)
+        If behindCheck AndAlso Not File.Exists(PlannerFile) Then wrotePlanner = WritePlanner()
         Answers = New MsgAnswers(If(replies, {})) With {.Typed = typed}
         Form = Global.MelviVik.My.MyProject.Forms.Form1
-        Form.Show()
-        If behindCheck AndAlso Not Form.IsDisposed AndAlso Not File.Exists(PlannerFile) Then
-            Dim startup = GetFileNameFromBaseName("NORVINIX Capacity Planner Startup", "rtf")
-            If startup IsNot Nothing Then
-                Using text As New RichTextBox()
-                    text.LoadFile(startup)
-                    dwCSumplan = Len(text.Text)
-                End Using
-                Form.plannerchecksumssave()
-                wrotePlanner = True
-            End If
-        End If
         poll.Start()
+        Form.Show()
         Dim until = Date.Now.AddSeconds(30)
-        Do Until Form.IsDisposed OrElse Form.Enabled OrElse Date.Now > until
+        Do Until Form.IsDisposed OrElse (Form.Enabled AndAlso StartupText IsNot Nothing) OrElse Date.Now > until
             Application.DoEvents()
             Threading.Thread.Sleep(5)
         Loop
     End Sub
 
+    ''' <summary>
+    ''' Writes the planner.dat that the startup check accepts, with Form1's own writer, for the
+    ''' startup file as it stands, counted as StartupForm counts it, in the folder DataFileRead
+    ''' finds. False when there is no startup file.
+    ''' </summary>
+    Public Shared Function WritePlanner() As Boolean
+        Dim startup = GetFileNameFromBaseName("NORVINIX Capacity Planner Startup", "rtf")
+        If startup Is Nothing Then Return False
+        Using text As New RichTextBox()
+            text.LoadFile(startup)
+            dwCSumplan = Len(text.Text)
+        End Using
+        DataFileRead()
+        Global.MelviVik.My.MyProject.Forms.Form1.plannerchecksumssave()
+        Return True
+    End Function
+
     Public Shared ReadOnly Property PlannerFile As String
         Get
-            Return IO.Path.Combine(strDir, "planner.dat")
+            Return IO.Path.Combine(ProgramFolder, "planner.dat")
+        End Get
+    End Property
+
+    ''' <summary>The folder of the program and its data files, which DataFileRead makes strDir.</summary>
+    Public Shared ReadOnly Property ProgramFolder As String
+        Get
+            Return AppDomain.CurrentDomain.BaseDirectory
         End Get
     End Property
 
@@ -114,9 +128,7 @@ Public Class StartedProgram
     Public Sub Dispose() Implements IDisposable.Dispose
         poll.Stop()
         poll.Dispose()
-        For Each f In Application.OpenForms.OfType(Of StartupForm)().ToList()
-            f.Dispose()
-        Next
+        Global.MelviVik.My.MyProject.Forms.StartupForm = Nothing
         If Not Form.IsDisposed Then
             Form.Close()
             Form.Dispose()

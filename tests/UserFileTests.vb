@@ -4,7 +4,7 @@ Public Class UserFileTests
 
     <Fact>
     Public Sub SavedUserFileReadsBackTheSameLimits()
-        Using folder As New TempDataFolder()
+        Using program As New StartedProgram(), folder As New TempDataFolder()
             TurretStowedLimits(ctlNorvinixLimitsSetup.Sector.Rear).CCW = 171
             BackStabilitiesStandard(BackStabilityIndex.Locked).dblLimits(BackStabilityPosition.StubLimit4) = 47
             BackStabilitiesStandard(BackStabilityIndex.Locked).dwSlewMinus = 66
