@@ -141,8 +141,9 @@ Partial Public Class Form1
     End Sub
     ''' <summary>
     ''' When planner.dat exists, sets plannerfilepresent to 1 so its checksum is compared. When it
-    ''' is missing, a wrong passcode closes the form. A correct one saves the user file and writes a
-    ''' fresh planner.dat. Either way plannerfilepresent is then set to 0.
+    ''' is missing, a wrong passcode closes the form, and so does any entry while plannercode holds
+    ''' none (VB compares Nothing equal to an empty box). A correct one saves the user file and
+    ''' writes a fresh planner.dat. Either way plannerfilepresent is then set to 0.
     ''' </summary>
     Public Sub plannerdatpresent()
         Dim filename As String = strDir + "\planner.dat"
@@ -150,7 +151,7 @@ Partial Public Class Form1
         If Not File.Exists(filename) Then
             frmMsg.TextBox1.Visible = True
             frmMsg.Show(Messages.dsNofile + " planner.dat " + Messages.dstoread + vbCrLf + vbCrLf + "Please enter the passcode below to continue", vbOKOnly, 10000, "Ok", "Cancel")
-            If frmMsg.TextBox1.Text <> plannercode Then
+            If plannercode Is Nothing OrElse frmMsg.TextBox1.Text <> plannercode Then
                 Me.Close()
             Else
                 TandemLiftInterface.Instance.InTandemLift = True

@@ -16,9 +16,11 @@ Public Class StartTests
         End Using
     End Sub
 
-    <Fact>
-    Public Sub WithoutPlannerDatAWrongPasscodeClosesTheProgram()
-        Using program As New StartedProgram(behindCheck:=False, typed:="not the passcode")
+    <Theory>
+    <InlineData("not the passcode")>
+    <InlineData("")>
+    Public Sub WithoutPlannerDatAWrongPasscodeClosesTheProgram(passcode As String)
+        Using program As New StartedProgram(behindCheck:=False, typed:=passcode)
             Assert.Contains(program.Answers.Seen, Function(m) m.Contains("planner.dat") AndAlso m.Contains("passcode"))
             Assert.True(program.Form.IsDisposed)
             Assert.False(File.Exists(StartedProgram.PlannerFile))
