@@ -74,7 +74,7 @@ Public Class StartTests
         AddHandler poll.Tick,
             Sub()
                 Dim startup = Application.OpenForms.OfType(Of StartupForm)().FirstOrDefault()
-                mainForm = Application.OpenForms.OfType(Of Form1)().FirstOrDefault()
+                mainForm = If(Application.OpenForms.OfType(Of Form1)().FirstOrDefault(), mainForm)
                 If startup IsNot Nothing AndAlso startup.Visible Then
                     startupShown = True
                     startup.btnOK.PerformClick()
