@@ -178,7 +178,7 @@ Partial Public Class Form1
     ''' posture kept is left in the globals, with dblRatedCap the lowest capacity over cant and gradient.
     ''' </summary>
     Private Function DoRadHgt(ByVal radius As Double, ByVal height As Double) As eLiftState
-        Dim vx, vy, cx, baseY, px, py, dx, dy, dist, lv, bend, fore, dipp, cap As Double
+        Dim vx, vy, cx, cy, baseY, px, py, dx, dy, dist, lv, bend, fore, dipp, cap As Double
         Dim stub As Integer
         Dim cutHere As Boolean
 
@@ -198,9 +198,15 @@ Partial Public Class Form1
             Case 2
                 If ((dwHookConfig And 2) = 2 And dwAltDipFit = 0) Or ((dwHookConfig And 32) = 32 And dwAltDipFit = 1) Then cx = dblQhDb
             Case 3
-                ' The jib is taken in line with the dipper
-                vx = vx + dblAltDb + If(AnalogInputChannels(3).IsAllocated, AnalogInputChannels(3).UnfilteredCalibratedValue, 0)
-                vy = vy - dblAltStep
+                If fourboomCalcOpt = eCalcOptions.jibhoriz Then
+                    ' The jib held horizontal stays level, as the quick hitch does
+                    cx = dblAltDb + If(AnalogInputChannels(3).IsAllocated, AnalogInputChannels(3).UnfilteredCalibratedValue, 0)
+                    cy = dblAltStep
+                Else
+                    ' The jib is taken in line with the dipper
+                    vx = vx + dblAltDb + If(AnalogInputChannels(3).IsAllocated, AnalogInputChannels(3).UnfilteredCalibratedValue, 0)
+                    vy = vy - dblAltStep
+                End If
         End Select
         lv = Math.Sqrt(vx * vx + vy * vy)
         If dwRoadDuty = 1 Then
@@ -215,12 +221,12 @@ Partial Public Class Form1
             px = dblXs + dblSb * Math.Cos(stub * DEGTORAD)
             py = baseY + dblSb * Math.Sin(stub * DEGTORAD)
             dx = radius - cx - px
-            dy = height - py
+            dy = height + cy - py
             dist = Math.Sqrt(dx * dx + dy * dy)
             If dist > dblFb + lv Or dist < Math.Abs(dblFb - lv) Or dist = 0 Then Continue For
             bend = Math.Acos((dblFb * dblFb + dist * dist - lv * lv) / (2 * dblFb * dist))
             fore = (Math.Atan2(dy, dx) + bend) * RADTODEG
-            dipp = Math.Atan2(height - py - dblFb * Math.Sin(fore * DEGTORAD), radius - cx - px - dblFb * Math.Cos(fore * DEGTORAD)) * RADTODEG - Math.Atan2(vy, vx) * RADTODEG
+            dipp = Math.Atan2(height + cy - py - dblFb * Math.Sin(fore * DEGTORAD), radius - cx - px - dblFb * Math.Cos(fore * DEGTORAD)) * RADTODEG - Math.Atan2(vy, vx) * RADTODEG
             If Not WithinLimit(180 + fore - stub, dblForeMin, dblForeMax) Then Continue For
             If dwAltDipFit = 1 Then
                 If Not WithinLimit(180 + dipp - fore, dblAltDipperMin, dblAltDipperMax) Then Continue For
@@ -228,7 +234,7 @@ Partial Public Class Form1
                 Continue For
             End If
 
-            SetAGlobs(stub, fore, dipp, dipp)
+            SetAGlobs(stub, fore, dipp, If(dwHookOn = 3 And fourboomCalcOpt = eCalcOptions.jibhoriz, 0, dipp))
             cutHere = False
             cap = Double.MaxValue
             For Each cantA As Double In cantAngles

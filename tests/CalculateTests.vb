@@ -141,6 +141,29 @@ Public Class CalculateTests
         End Using
     End Sub
 
+    ' Four-boom option: with the jib fitted and "jib horizontal" chosen, the kept posture holds the
+    ' jib level and still puts its end on the lift asked for.
+    <Fact>
+    Public Sub JibHorizontalOptionKeepsTheJibLevelOnTheLift()
+        Using p As New StartedProgram()
+            Dim f = p.Form
+            f.radJib.Checked = True
+            fourboomCalcOpt = eCalcOptions.jibhoriz
+            Try
+                Calculate(f, "0.50", "6.00", "1.50", "0", "90")
+                With f.dataFoundAtLowestCapacity
+                    Assert.Equal(0.0, .jib)
+                    SetAGlobs(.stub, .fore, .dipp, .jib)
+                End With
+                DoArm()
+                Assert.InRange(dblRadiusHook, 5980, 6020)
+                Assert.InRange(dblHeightHook, 1480, 1520)
+            Finally
+                fourboomCalcOpt = eCalcOptions.full
+            End Try
+        End Using
+    End Sub
+
     ' The load chart's points: at each radius the highest and lowest heights the search reaches.
     <Fact>
     Public Sub ReachablePointsAtASlewBoundTheLiftsThatCanBeMade()
