@@ -57,13 +57,11 @@ Partial Public Class Form1
             If setLeftDistanceToCentre < dblTailz Then
                 WallSetTooClose = True
             Else
-                For phi = 1 To rightphi
-                    If tailx * Math.Sin(phi * (Math.PI / 180)) + dblTailz * Math.Abs(Math.Cos(phi * (Math.PI / 180))) > setLeftDistanceToCentre Then
-                        LeftWallHit = True
-                        SlewAngleToShow = If(LiftingOverTheFront, phi - 1, 180 - (phi - 1))
-                        Exit For
-                    End If
-                Next
+                phi = TailPassesWallAt(tailx, rightphi, setLeftDistanceToCentre)
+                If phi > 0 Then
+                    LeftWallHit = True
+                    SlewAngleToShow = If(LiftingOverTheFront, phi - 1, 180 - (phi - 1))
+                End If
             End If
         End If
 
@@ -71,15 +69,25 @@ Partial Public Class Form1
             If setRightDistanceToCentre < dblTailz Then
                 WallSetTooClose = True
             Else
-                For phi = 1 To leftphi
-                    If tailx * Math.Sin(phi * (Math.PI / 180)) + dblTailz * Math.Abs(Math.Cos(phi * (Math.PI / 180))) > setRightDistanceToCentre Then
-                        RightWallHit = True
-                        SlewAngleToShow = If(LiftingOverTheFront, 360 - (phi - 1), 180 + (phi - 1))
-                        Exit For
-                    End If
-                Next
+                phi = TailPassesWallAt(tailx, leftphi, setRightDistanceToCentre)
+                If phi > 0 Then
+                    RightWallHit = True
+                    SlewAngleToShow = If(LiftingOverTheFront, 360 - (phi - 1), 180 + (phi - 1))
+                End If
             End If
         End If
     End Sub
+
+    ''' <summary>
+    ''' The first whole degree off the end line, up to lastPhi, at which the tail corner reaches
+    ''' further across than the wall; 0 when it stays clear.
+    ''' </summary>
+    Private Function TailPassesWallAt(ByVal tailx As Double, ByVal lastPhi As Integer, ByVal wall As Double) As Integer
+        Dim phi As Integer
+        For phi = 1 To lastPhi
+            If tailx * Math.Sin(phi * (Math.PI / 180)) + dblTailz * Math.Abs(Math.Cos(phi * (Math.PI / 180))) > wall Then Return phi
+        Next
+        Return 0
+    End Function
 
 End Class
