@@ -30,18 +30,20 @@ Partial Public Class Form1
         LblMachine.Text = strMake
         LblModel.Text = strModel
         LblSerNo.Text = strSerNo
+        ' Enabled here, before the form shows: under Mono a form enabled only once it is on screen
+        ' keeps its controls refusing the mouse.
+        Me.Enabled = True
         PowerUpTimer.Start()
     End Sub
 
     ''' <summary>
     ''' Runs once, with the files read. StartupForm shows the startup text and makes the planner
-    ''' checks as it loads; they may close this form, which must then be enabled and have no modal
-    ''' form over it (Mono ignores closing it otherwise). Past the checks the form offers the
+    ''' checks as it loads; they may close this form, which is enabled by then and must have no
+    ''' modal form over it (Mono ignores closing it otherwise). Past the checks the form offers the
     ''' machine's options.
     ''' </summary>
     Private Sub PowerUpTimer_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles PowerUpTimer.Tick
         PowerUpTimer.Stop()
-        Me.Enabled = True
         StartupForm.Show()
         If IsDisposed Then Exit Sub
         setValidOptions()

@@ -50,7 +50,13 @@ Public Class Msg
         ' Stored before ShowDialog because the click and tick handlers read it to choose Yes/No or
         ' OK/Cancel.
         Showng = Shown
+        ' A box shown from one of Form1's Leave handlers, as a mouse press moves the focus, takes
+        ' that press's release; under Mono the control pressed (Form1's active control by then)
+        ' captures the mouse once the box has closed, and would take every later click. It lets go
+        ' as soon as the press has been handled.
+        Dim pressed As Control = If(frmForm1 Is Nothing, Nothing, frmForm1.ActiveControl)
         Dim result As System.Windows.Forms.DialogResult = Me.ShowDialog
+        If pressed IsNot Nothing AndAlso pressed.IsHandleCreated Then pressed.BeginInvoke(New MethodInvoker(Sub() pressed.Capture = False))
         Return (result)
     End Function
 

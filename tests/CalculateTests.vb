@@ -75,6 +75,22 @@ Public Class CalculateTests
         End Using
     End Sub
 
+    ' A refusal box answered after a click moved the focus: the button pressed lets the mouse go,
+    ' so the next click reaches the control under it (under Mono it kept the capture).
+    <Fact>
+    Public Sub AfterARefusalBoxTheButtonPressedLetsTheMouseGo()
+        Using p As New StartedProgram()
+            Dim f = p.Form
+            f.txtPickLoad.Focus()
+            f.txtPickLoad.Text = ""
+            Dim press = Message.Create(f.btnCalc.Handle, &H201, New IntPtr(1), New IntPtr(&H50005))
+            GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.btnCalc, {press})
+            Assert.Equal({"Invalid Target Load Value"}, p.Answers.Seen)
+            Application.DoEvents()
+            Assert.False(f.btnCalc.Capture)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub SlewRangeButtonsChangeTheRangeTheNextCalculateUses()
         Using p As New StartedProgram()

@@ -8,8 +8,14 @@ Public Class StartTests
 
     <Fact>
     Public Sub OpensEnabledAfterStartupFormShowsTheStartupText()
+        ' Enabled as it shows: under Mono a form enabled later keeps refusing the mouse.
+        Dim enabledAsShown As Boolean
+        Dim main = Global.MelviVik.My.MyProject.Forms.Form1
+        AddHandler main.Shown, Sub() enabledAsShown = main.Enabled
         Using program As New StartedProgram()
             Assert.Contains("machine information", program.StartupText)
+            Assert.Same(main, program.Form)
+            Assert.True(enabledAsShown)
             Assert.True(program.Form.Enabled)
             Assert.Same(program.Form, frmForm1)
             Assert.Empty(program.Answers.Seen)
