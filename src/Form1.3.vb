@@ -605,7 +605,12 @@ Partial Public Class Form1
     End Sub
 
     Private Sub PictureBox1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox1.Click
-        System.Diagnostics.Process.Start("http://www.machine-vendor.example")
+        ' Mono's shell open reaches no browser on Linux: there xdg-open is started with the address.
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            System.Diagnostics.Process.Start("xdg-open", "http://www.machine-vendor.example")
+        Else
+            System.Diagnostics.Process.Start("http://www.machine-vendor.example")
+        End If
     End Sub
 
     Private Sub btnToggleSlewRange_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnToggleSlewRange.Click

@@ -145,6 +145,33 @@ Public Class ScreensTests
         End Using
     End Sub
 
+    ' The logo, as big as the designer sets it, hands the vendor's address to the desktop's opener
+    ' (xdg-open, which gives it to $BROWSER here).
+    <Fact>
+    Public Sub LogoClickOpensTheVendorAddress()
+        Dim folder = IO.Path.Combine(IO.Path.GetTempPath(), "melvivik-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        Dim browser = IO.Path.Combine(folder, "browser"), opened = IO.Path.Combine(folder, "opened")
+        File.WriteAllText(browser, "#!/bin/sh" & vbLf & "echo ""$1"" > '" & opened & "'" & vbLf)
+        Process.Start("chmod", "+x '" & browser & "'").WaitForExit()
+        Dim oldBrowser = Environment.GetEnvironmentVariable("BROWSER")
+        Environment.SetEnvironmentVariable("BROWSER", browser)
+        Try
+            Using p As New StartedProgram()
+                Assert.Equal(New Size(108, 36), p.Form.PictureBox1.Size)
+                GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(p.Form.PictureBox1, {EventArgs.Empty})
+                Dim until = Date.Now.AddSeconds(20)
+                Do Until File.Exists(opened) OrElse Date.Now > until
+                    Threading.Thread.Sleep(100)
+                Loop
+                Assert.Equal("http://www.machine-vendor.example", File.ReadAllText(opened).Trim())
+            End Using
+        Finally
+            Environment.SetEnvironmentVariable("BROWSER", oldBrowser)
+            Directory.Delete(folder, True)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub LoadChartShownDirectlyDrawsTwoSeriesForSlew0And90()
         Using p As New StartedProgram(), chart As New LoadChart()
