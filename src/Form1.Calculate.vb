@@ -274,14 +274,15 @@ Partial Public Class Form1
     ''' <summary>
     ''' Searches every slew of the range (and the other end when both ends are planned) at every height
     ''' from min to max and radius from min to max in dblStepped steps. Keeps the lowest rated capacity at
-    ''' each slew (RatMin), whether the whole lift can be made there (Gn), the highest height reached
+    ''' each slew (RatMin), whether the lift is safe there (Gn: as the verdict's rule, that slew's lowest
+    ''' capacity covers the load and the max lift height is reached), the highest height reached
     ''' (TopFound), the highest point of the machine (TopHighest) and the lift point of the lowest capacity.
     ''' </summary>
     Private Sub FindLiftsAtSpecifiedHeights()
         Dim lower, upper, slew, s, done, total As Integer
         Dim doOtherSide As Boolean = doCalculationsForBothEndsOfMachine
         Dim hgt, rad As Double
-        Dim allReached As Boolean
+        Dim topReached As Boolean
         Dim reached As eLiftState
 
         dataFoundAtLowestCapacity = New DataAtLowestCapacity
@@ -297,7 +298,7 @@ Partial Public Class Form1
                 dblSlewTarg = dblSlewAngle
                 liftPlanned(s) = True
                 RatMin(s) = 99999
-                allReached = True
+                topReached = False
                 hgt = dblHeightMin
                 Do
                     rad = radiusMin
@@ -306,6 +307,7 @@ Partial Public Class Form1
                         If liftWasCut Then liftCut(s) = True : BackwardsStabilityCutsActivated = True
                         If reached = eLiftState.enumReachable Then
                             If TopFound < hgt Then TopFound = hgt
+                            If hgt = dblHeightMax Then topReached = True
                             If TopHighest < dblHighest Then TopHighest = dblHighest
                             If hgt = dblHeightMin Then dataFoundAtLowestCapacity.canReachMinimumHeight = True
                             If dblRatedCap < RatMin(s) Then RatMin(s) = dblRatedCap
@@ -324,8 +326,6 @@ Partial Public Class Form1
                                     .jib = dblFAltDipperA
                                 End With
                             End If
-                        Else
-                            allReached = False
                         End If
                         If rad >= radiusMax Then Exit Do
                         rad = Math.Min(rad + dblStepped, radiusMax)
@@ -333,7 +333,7 @@ Partial Public Class Form1
                     If hgt >= dblHeightMax Then Exit Do
                     hgt = Math.Min(hgt + dblStepped, dblHeightMax)
                 Loop
-                Gn(s) = allReached And RatMin(s) >= TargetLoad
+                Gn(s) = topReached And RatMin(s) >= TargetLoad
                 done = done + 1
                 ProgressBar1.Value = Math.Min(ProgressBar1.Maximum, CInt(done * CLng(ProgressBar1.Maximum) \ Math.Max(total, 1)))
             Next

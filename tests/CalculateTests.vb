@@ -91,6 +91,24 @@ Public Class CalculateTests
         End Using
     End Sub
 
+    ' The safe arcs follow the verdict: a lift that is OK at every slew of the range is one safe arc,
+    ' even where some points of the radius and height range are out of reach.
+    <Fact>
+    Public Sub SafeArcsAgreeWithTheLiftVerdict()
+        Using p As New StartedProgram()
+            Dim f = p.Form
+            f.radJib.Checked = True
+            f.txtPickLoad.Text = "1.50"
+            f.txtMinLiftRadius.Text = "3.00"
+            f.txtMaxLiftRadius.Text = "5.00"
+            f.txtHeightMin.Text = "0.00"
+            f.txtHeightMax.Text = "3.00"
+            f.btnCalc.PerformClick()
+            Assert.Equal(Color.LimeGreen, f.lblLiftOk.BackColor)
+            Assert.Contains("Safe arc 135 - 225", f.lblArcTop.Text & f.lblArcBot.Text)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub SlewRangeButtonsChangeTheRangeTheNextCalculateUses()
         Using p As New StartedProgram()
