@@ -258,7 +258,7 @@ Public Class AnalogInputChannel
                     lower = tempOffset
                 End If
                 If dblGain > 0 Then
-                    upper = dblMaxLengthOrPressure / dblGain + dwOffset + RAW_MAX
+                    upper = (dblMaxLengthOrPressure - dblMinLengthOrPressure) / dblGain + dwOffset + RAW_MAX
                 Else
                     upper = MAX_BITS
                 End If
