@@ -55,6 +55,8 @@ Public Class BoomAngles
             dblForeMin = Convert.ToDouble(txtForeMin.Text)
         End If
         If dwAltDipOpt = eSpecialSensorOpt.altDipper Then
+            dblDipperMax = Convert.ToDouble(txtDipperMax.Text)
+            dblDipperMin = Convert.ToDouble(txtDipperMin.Text)
             dblAltDipperMax = Convert.ToDouble(txtAltJibMax.Text)
             dblAltDipperMin = Convert.ToDouble(txtAltJibMin.Text)
         ElseIf dwAltDipOpt >= 3 Then
@@ -91,9 +93,9 @@ Public Class BoomAngles
                 txtToCheck.Select(0, txtToCheck.Text.Length())
                 errorProvider1.SetError(txtToCheck, strErr)
             End If
-            ' CInt rounds before comparing, so any entry from 359.5 to 360.5 becomes 0.0, and text
+            ' Only an entry of exactly 360 becomes 0.0, and text
             ' that is not a number throws into the Catch below.
-            If CInt(s) = 360 Then
+            If CDbl(s) = 360 Then
                 txtToCheck.Text = "0.0"
             End If
         Catch
