@@ -193,8 +193,8 @@ Public Class COP008
                 calcdone = 0
                 Exit Sub
             Else
-                evenload1 = load1.Text
-                evenload2 = load2.Text
+                evenload1 = Val(load1.Text)
+                evenload2 = Val(load2.Text)
                 ' In uneven mode the 40t limit is checked against the sum of both shares.
                 totalload = Math.Round((Val(load1.Text) + Val(load2.Text)), 2)
                 If totalload >= 40 Then

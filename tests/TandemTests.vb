@@ -78,6 +78,11 @@ Public Class TandemTests
                 cop.load2.Text = "8"
                 cop.btnCalc.PerformClick()
                 Assert.Equal("12.00", p.Form.txtPickLoad.Text)
+                ' Loads typed with their unit are read by their number, as the 40 t check reads them.
+                cop.load1.Text = "4t"
+                cop.load2.Text = "6 t"
+                cop.btnCalc.PerformClick()
+                Assert.Equal("9.00", p.Form.txtPickLoad.Text)
             Finally
                 CloseCop008()
             End Try
