@@ -19,10 +19,10 @@ Partial Public Class Form1
             If endswapped = 0 Then 'not swapped
                 If chkleft.Checked And Not chkright.Checked And Not chkWallRestrict.Checked Then 'just left side setting distancetocentre
                     ldist = setLeftDistanceToCentre / radiusMax 'm so left slew only so l=o sin theta and slew 180-theta
-                    slewsinleft = Math.Abs(Math.Sin(ldist))
-                    ' Asin undoes Sin only for arguments up to pi/2, so this gives back ldist read
-                    ' as radians, turned into degrees. For example 5000 / 10000 = 0.5, Sin gives
-                    ' 0.4794, Asin gives 0.5, which is about 28.65°, so slew max becomes 208.65.
+                    slewsinleft = Math.Min(Math.Abs(ldist), 1)
+                    ' Asin of the ratio (held at 1 at most) gives the slew angle, turned into
+                    ' degrees. For example 5000 / 10000 = 0.5, Asin gives about 0.5236, which is
+                    ' 30°, so slew max becomes 210.
                     slewleft = Math.Abs((Math.Asin(slewsinleft)) / (Math.PI / 180))
                     txtSlewMax.Text = Convert.ToString(180 + slewleft)
                     txtSlewMin.Text = "90"
@@ -30,7 +30,7 @@ Partial Public Class Form1
                 ElseIf Not chkleft.Checked And chkright.Checked And Not chkWallRestrict.Checked Then  'just right side setting distancetocentre
 
                     rdist = setRightDistanceToCentre / radiusMax
-                    slewsinright = Math.Abs(Math.Sin(rdist))
+                    slewsinright = Math.Min(Math.Abs(rdist), 1)
                     slewright = Math.Abs((Math.Asin(slewsinright)) / (Math.PI / 180))
                     txtSlewMin.Text = Convert.ToString(180 - slewright)
                     txtSlewMax.Text = "270"
@@ -38,12 +38,12 @@ Partial Public Class Form1
                 ElseIf chkleft.Checked And chkright.Checked And Not chkWallRestrict.Checked Then 'both chosen
 
                     ldist = setLeftDistanceToCentre / radiusMax 'm so left slew only so l=o sin theta and slew 180-theta
-                    slewsinleft = Math.Abs(Math.Sin(ldist))
+                    slewsinleft = Math.Min(Math.Abs(ldist), 1)
                     slewleft = Math.Abs((Math.Asin(slewsinleft)) / (Math.PI / 180))
                     txtSlewMax.Text = Convert.ToString(180 + slewleft)
 
                     rdist = setRightDistanceToCentre / radiusMax
-                    slewsinright = Math.Abs(Math.Sin(rdist))
+                    slewsinright = Math.Min(Math.Abs(rdist), 1)
                     slewright = Math.Abs((Math.Asin(slewsinright)) / (Math.PI / 180))
                     txtSlewMin.Text = Convert.ToString(180 - slewright)
 
@@ -51,7 +51,7 @@ Partial Public Class Form1
 
                     If setLeftDistanceToCentre < wallcheck Then
                         ldist = setLeftDistanceToCentre / radiusMax
-                        slewsinleft = Math.Abs(Math.Sin(ldist)) 'm so left slew only so l=o sin theta and slew 180-theta
+                        slewsinleft = Math.Min(Math.Abs(ldist), 1) 'm so left slew only so l=o sin theta and slew 180-theta
                         slewleft = Math.Abs((Math.Asin(slewsinleft)) / (Math.PI / 180))
                         txtSlewMax.Text = Convert.ToString(180 + slewleft)
                         ' A wall closer than dblTailx gives 0 and one at or beyond it gives 1.
@@ -79,7 +79,7 @@ Partial Public Class Form1
 
                     If setRightDistanceToCentre < wallcheck Then
                         rdist = setRightDistanceToCentre / radiusMax
-                        slewsinright = Math.Abs(Math.Sin(rdist))
+                        slewsinright = Math.Min(Math.Abs(rdist), 1)
                         slewright = Math.Abs((Math.Asin(slewsinright)) / (Math.PI / 180))
                         txtSlewMin.Text = Convert.ToString(180 - slewright)
                         If setRightDistanceToCentre < dblTailx Then
@@ -101,7 +101,7 @@ Partial Public Class Form1
 
                     If setLeftDistanceToCentre < wallcheck Then
                         ldist = setLeftDistanceToCentre / radiusMax
-                        slewsinleft = Math.Abs(Math.Sin(ldist)) 'm so left slew only so l=o sin theta and slew 180-theta
+                        slewsinleft = Math.Min(Math.Abs(ldist), 1) 'm so left slew only so l=o sin theta and slew 180-theta
                         slewleft = Math.Abs((Math.Asin(slewsinleft)) / (Math.PI / 180))
                         txtSlewMax.Text = Convert.ToString(180 + slewleft)
                         If setLeftDistanceToCentre < dblTailx Then
@@ -116,7 +116,7 @@ Partial Public Class Form1
 
                     If setRightDistanceToCentre < wallcheck Then
                         rdist = setRightDistanceToCentre / radiusMax
-                        slewsinright = Math.Abs(Math.Sin(rdist))
+                        slewsinright = Math.Min(Math.Abs(rdist), 1)
                         slewright = Math.Abs((Math.Asin(slewsinright)) / (Math.PI / 180))
                         txtSlewMin.Text = Convert.ToString(180 - slewright)
                         If setRightDistanceToCentre < dblTailx Then
@@ -136,7 +136,7 @@ Partial Public Class Form1
                 ' minus the angle, and a right distance sets slew max to the angle itself.
                 If chkleft.Checked And Not chkright.Checked And Not chkWallRestrict.Checked Then 'just left side setting distancetocentre
                     ldist = setLeftDistanceToCentre / radiusMax 'm so left slew only so l=o sin theta and slew 180-theta
-                    slewsinleft = Math.Abs(Math.Sin(ldist))
+                    slewsinleft = Math.Min(Math.Abs(ldist), 1)
                     slewleft = Math.Abs((Math.Asin(slewsinleft)) / (Math.PI / 180))
                     txtSlewMin.Text = Convert.ToString(360 - slewleft)
                     txtSlewMax.Text = "90"
@@ -144,7 +144,7 @@ Partial Public Class Form1
                 ElseIf Not chkleft.Checked And chkright.Checked And Not chkWallRestrict.Checked Then  'just right side setting distancetocentre
 
                     rdist = setRightDistanceToCentre / radiusMax
-                    slewsinright = Math.Abs(Math.Sin(rdist))
+                    slewsinright = Math.Min(Math.Abs(rdist), 1)
                     slewright = Math.Abs((Math.Asin(slewsinright)) / (Math.PI / 180))
                     txtSlewMax.Text = Convert.ToString(slewright)
                     txtSlewMin.Text = "270"
@@ -152,12 +152,12 @@ Partial Public Class Form1
                 ElseIf chkleft.Checked And chkright.Checked And Not chkWallRestrict.Checked Then 'both chosen
 
                     ldist = setLeftDistanceToCentre / radiusMax 'm so left slew only so l=o sin theta and slew 180-theta
-                    slewsinleft = Math.Abs(Math.Sin(ldist))
+                    slewsinleft = Math.Min(Math.Abs(ldist), 1)
                     slewleft = Math.Abs((Math.Asin(slewsinleft)) / (Math.PI / 180))
                     txtSlewMin.Text = Convert.ToString(360 - slewleft)
 
                     rdist = setRightDistanceToCentre / radiusMax
-                    slewsinright = Math.Abs(Math.Sin(rdist))
+                    slewsinright = Math.Min(Math.Abs(rdist), 1)
                     slewright = Math.Abs((Math.Asin(slewsinright)) / (Math.PI / 180))
                     txtSlewMax.Text = Convert.ToString(slewright)
 
@@ -165,7 +165,7 @@ Partial Public Class Form1
 
                     If setLeftDistanceToCentre < wallcheck Then
                         ldist = setLeftDistanceToCentre / radiusMax
-                        slewsinleft = Math.Abs(Math.Sin(ldist)) 'm so left slew only so l=o sin theta and slew 180-theta
+                        slewsinleft = Math.Min(Math.Abs(ldist), 1) 'm so left slew only so l=o sin theta and slew 180-theta
                         slewleft = Math.Abs((Math.Asin(slewsinleft)) / (Math.PI / 180))
                         txtSlewMin.Text = Convert.ToString(360 - slewleft)
                         If setLeftDistanceToCentre < dblTailx Then
@@ -175,7 +175,7 @@ Partial Public Class Form1
                         End If
                     Else 'zeroise the left side (at 270
                         slewsinleft = 1
-                        txtSlewMax.Text = "270"
+                        txtSlewMin.Text = "270"
 
                     End If
                     ' This mirrors the unswapped case with the test reversed: the right wall angle
@@ -190,7 +190,7 @@ Partial Public Class Form1
 
                     If setRightDistanceToCentre < wallcheck Then
                         rdist = setRightDistanceToCentre / radiusMax
-                        slewsinright = Math.Abs(Math.Sin(rdist))
+                        slewsinright = Math.Min(Math.Abs(rdist), 1)
                         slewright = Math.Abs((Math.Asin(slewsinright)) / (Math.PI / 180))
                         txtSlewMax.Text = Convert.ToString(slewright)
                         If setRightDistanceToCentre < dblTailx Then
@@ -200,7 +200,7 @@ Partial Public Class Form1
                         End If
                     Else 'zeroise the right side (at 90
                         slewsinright = 1
-                        txtSlewMin.Text = "90"
+                        txtSlewMax.Text = "90"
                     End If
                     txtSlewMin.Text = txtSetLeftDistanceToCentre.Text
                     slewfromwallleft = CType(txtSlewMin.Text, Integer)
@@ -212,7 +212,7 @@ Partial Public Class Form1
 
                     If setLeftDistanceToCentre < wallcheck Then
                         ldist = setLeftDistanceToCentre / radiusMax
-                        slewsinleft = Math.Abs(Math.Sin(ldist)) 'm so left slew only so l=o sin theta and slew 180-theta
+                        slewsinleft = Math.Min(Math.Abs(ldist), 1) 'm so left slew only so l=o sin theta and slew 180-theta
                         slewleft = Math.Abs((Math.Asin(slewsinleft)) / (Math.PI / 180))
                         If setLeftDistanceToCentre < dblTailx Then
                             leftwallallow = 0
@@ -221,12 +221,13 @@ Partial Public Class Form1
                         End If
                     Else 'zeroise left (at 270
                         slewsinleft = 1
+                        slewleft = 90
                         txtSlewMax.Text = "270"
                     End If
 
                     If setRightDistanceToCentre < wallcheck Then
                         rdist = setRightDistanceToCentre / radiusMax
-                        slewsinright = Math.Abs(Math.Sin(rdist))
+                        slewsinright = Math.Min(Math.Abs(rdist), 1)
                         slewright = Math.Abs((Math.Asin(slewsinright)) / (Math.PI / 180))
                         If setRightDistanceToCentre < dblTailx Then
                             rightwallallow = 0
@@ -235,6 +236,7 @@ Partial Public Class Form1
                         End If
                     Else 'zeroise the right side (at 90
                         slewsinright = 1
+                        slewright = 90
                         txtSlewMin.Text = "90"
                     End If
                     ' The Double result is rounded into an Integer. If that conversion fails the

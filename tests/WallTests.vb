@@ -70,8 +70,8 @@ Public Class WallTests
         End Using
     End Sub
 
-    ' Without walls the ticked distance bounds the slew range: 2.00 m at 5.00 m radius is 0.4 rad,
-    ' 23° left of 180.
+    ' Without walls the ticked distance bounds the slew range: 2.00 m at 5.00 m radius reaches the
+    ' distance at asin 0.4, 23.6° left of 180.
     <Fact>
     Public Sub LeftDistanceToCentreBoundsTheSlewRange()
         Using program As New StartedProgram()
@@ -81,7 +81,7 @@ Public Class WallTests
             program.Form.txtSetLeftDistanceToCentre.Text = "2.00"
             program.Form.btnCalc.PerformClick()
             Assert.Equal("90", program.Form.txtSlewMin.Text)
-            Assert.Equal("203", program.Form.txtSlewMax.Text)
+            Assert.Equal("204", program.Form.txtSlewMax.Text)
             Assert.True(CalculationDone)
         End Using
     End Sub
@@ -103,6 +103,22 @@ Public Class WallTests
                 CalculateWithWall(program.Form, True, "2.22", "45")
                 Assert.Equal("Wall Hit By CW", program.Form.LblNotOk.Text)
                 Assert.Contains(program.Answers.Seen, Function(m) m.StartsWith("Use Slew angle 30 "))
+            End Using
+        Finally
+            endswapped = 0
+        End Try
+    End Sub
+
+    ' Over the front end a left wall out of reach leaves the left side open, down to 270.
+    <Fact>
+    Public Sub AWallOutOfReachLeavesItsSideOpen()
+        Try
+            Using program As New StartedProgram()
+                program.Form.chkWallRestrict.Checked = True
+                program.Form.chkwallleft.Checked = True
+                program.Form.btnSwapEnd.PerformClick()
+                CalculateWithWall(program.Form, True, "9.00", "45")
+                Assert.Equal("270", program.Form.txtSlewMin.Text)
             End Using
         Finally
             endswapped = 0
