@@ -425,7 +425,12 @@ Partial Public Class Form1
             maxreach = dblXs + dblSb + dblFb + dblDb + dblAltDb
         End If
 
-        Dim lifts As Double = txtMaxLiftRadius.Text
+        Dim lifts As Double
+        If Not Double.TryParse(txtMaxLiftRadius.Text, lifts) Then
+            frmMsg.Show("Please enter a valid Max Lift Radius", vbOKOnly, 20000, "Ok", "Cancel")
+            CalculationDone = False
+            Return
+        End If
 
         Dim dblmaxreach As Double = maxreach / 1000.0
 
@@ -624,6 +629,8 @@ Partial Public Class Form1
             ' Both device contexts are released before the bitmap is handed to the clipboard.
             g1.ReleaseHdc(dc1)
             g2.ReleaseHdc(dc2)
+            g1.Dispose()
+            g2.Dispose()
 
             Clipboard.SetDataObject(memoryImage1)
         Else
@@ -638,6 +645,8 @@ Partial Public Class Form1
             BitBlt(dc2, 0, 0, 1348, 812, dc1, 0, 0, &HCC0020)
             g1.ReleaseHdc(dc1)
             g2.ReleaseHdc(dc2)
+            g1.Dispose()
+            g2.Dispose()
             Clipboard.SetDataObject(memoryImage1)
         End If
         frmMsg.Show("Window has been saved to clipboard and is available to paste to your report", vbOKOnly, 10000, "Ok", "Cancel")
