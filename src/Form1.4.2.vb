@@ -451,6 +451,9 @@ Partial Public Class Form1
             ' Back to the 90° sector from 135 to 225.
             txtSlewMin.Text = "135"
             txtSlewMax.Text = "225"
+            btnFullCircle.Text = "Full Circle"
+            fullcircle = 0
+            btnToggleSlewRange.Enabled = True
             pnlslewrange.Visible = True
             pnlLeftAndRightPerpDistance.Visible = False
             txtSetLeftDistanceToCentre.Enabled = False
@@ -512,7 +515,7 @@ Partial Public Class Form1
             End If
             If chkSetDistanceToCentre.Checked Then
                 btnSwapEnd.Enabled = True
-            Else
+            ElseIf fullcircle = 0 Then
                 btnToggleSlewRange.Enabled = True
             End If
         End If

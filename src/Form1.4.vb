@@ -120,6 +120,9 @@ Partial Public Class Form1
             pnlmax.Visible = True
             txtSlewMin.Text = "135"
             txtSlewMax.Text = "225"
+            btnFullCircle.Text = "Full Circle"
+            fullcircle = 0
+            btnToggleSlewRange.Enabled = True
             pnlslewrange.Visible = True
             pnlLeftAndRightPerpDistance.Visible = False
             txtSetLeftDistanceToCentre.Enabled = False
@@ -144,7 +147,8 @@ Partial Public Class Form1
     Private Sub chkDoBothEndsOfMachine_CheckedChanged(sender As Object, e As EventArgs) Handles chkDoBothEndsOfMachine.CheckedChanged
         planning.doCalculationsForBothEndsOfMachine = chkDoBothEndsOfMachine.Checked
         ' With both ends calculated there is no single end to swap, so swapping and slew-range
-        ' toggling are disabled. Both are re-enabled when this is unticked.
+        ' toggling are disabled. Both are re-enabled when this is unticked, the toggle only
+        ' outside full circle.
         If chkDoBothEndsOfMachine.Checked Then
             If chkSetDistanceToCentre.Checked Then
                 Label71.Text = "Lifting Both Ends"
@@ -176,7 +180,7 @@ Partial Public Class Form1
             End If
             If chkSetDistanceToCentre.Checked Then
                 btnSwapEnd.Enabled = True
-            Else
+            ElseIf fullcircle = 0 Then
                 btnToggleSlewRange.Enabled = True
             End If
         End If

@@ -123,6 +123,12 @@ Public Class CalculateTests
             f.btnFullCircle.PerformClick()
             Calculate(f, "1.00", "5.00", "2.00")
             Assert.Equal({135, 225}, {dwSlewMin, dwSlewMax})
+            ' Set-distance mode, left again, brings back the 90° sector, and full circle is one click away.
+            f.btnFullCircle.PerformClick()
+            f.chkSetDistanceToCentre.Checked = True
+            f.chkSetDistanceToCentre.Checked = False
+            f.btnFullCircle.PerformClick()
+            Assert.Equal({"0", "360"}, {f.txtSlewMin.Text, f.txtSlewMax.Text})
         End Using
     End Sub
 
