@@ -714,11 +714,11 @@ Partial Public Class Form1
             txtHeightMax.Text = CStr(dblReachableLiftHeight)
             planning.Info = "Would you also like to set the Min Lift Height to " & dblReachableLiftHeight & "m ?"
             frmMsg.Show(planning.Info, MsgBoxStyle.YesNo, 10000, "Ok", "Cancel")
-            btnViewMachine.Enabled = True
             If (frmMsg.DialogResult = Windows.Forms.DialogResult.Yes) Then
                 txtHeightMin.Text = CStr(dblReachableLiftHeight)
             End If
         End If
+        btnViewMachine.Enabled = True
     End Sub
 
     Private Sub txtHeightMin_leave(ByVal sender As Object, ByVal e As EventArgs) Handles txtHeightMin.Leave

@@ -98,6 +98,11 @@ Public Class ScreensTests
             Assert.StartsWith("Would you also like to set the Min Lift Height", p.Answers.Seen(1))
             Assert.Equal("0.00", f.txtHeightMin.Text)
         End Using
+        ' Declined, the offer still gives View Machine back.
+        Using p As New StartedProgram(replies:={DialogResult.No})
+            p.Form.BtnGetMaxHeight.PerformClick()
+            Assert.True(p.Form.btnViewMachine.Enabled)
+        End Using
     End Sub
 
     <Fact>
