@@ -98,7 +98,7 @@ Partial Public Class Form1
         ' The target load is set up again only when the entry parses.
         If Double.TryParse(txtPickLoad.Text, temp) Then
 
-            txtPickLoad.Text = Format(Val(txtPickLoad.Text), "0.00")
+            txtPickLoad.Text = Format(temp, "0.00")
             SetupTargetLoad()
         Else
             frmMsg.Show("Invalid Target Load Value", vbOKOnly, 20000, "Ok", "Cancel")
@@ -110,7 +110,7 @@ Partial Public Class Form1
         Dim temp As Double = 0
         If Double.TryParse(txtAttachLoad.Text, temp) Then
 
-            txtAttachLoad.Text = Format(Val(txtAttachLoad.Text), "0.00")
+            txtAttachLoad.Text = Format(temp, "0.00")
             SetupTargetLoad()
         Else
             frmMsg.Show("Invalid Attachment Load Value", vbOKOnly, 20000, "Ok", "Cancel")

@@ -42,6 +42,11 @@ Public Class CalculateTests
             Assert.True(f.LblNotOk.Visible)
             Assert.Equal("−−%", f.lblLiftOk.Text)
             Assert.True(f.Label20.Visible)
+            ' A load typed with a thousands separator is read whole when the box is left.
+            f.txtPickLoad.Focus()
+            f.txtPickLoad.Text = "1,000"
+            f.btnCalc.Focus()
+            Assert.Equal("1000.00", f.txtPickLoad.Text)
         End Using
     End Sub
 
