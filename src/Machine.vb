@@ -172,6 +172,7 @@ Public Class Machine
                 ' retracted length.
                 DipperLength = CStr((Module2.dblDb + Module2.AnalogInputChannels(1).MaxPressureOrLength) / 1000 * 50)
             End If
+            dippertail = Module2.dblDbr / 1000 * 50
             alp1x = CInt(Module2.dblAlpX / 1000 * 50)
             alp1y = CInt(Module2.dblAlpY / 1000 * 50)
             alp2x = CInt(Module2.dblAlp2X / 1000 * 50)
@@ -317,7 +318,7 @@ Public Class Machine
         g.DrawLine(chassisPen, X1, Y10, X10, Y10)
         g.DrawLine(chassisPen, X10, Y10, X10, Y11)
         g.DrawLine(chassisPen, X1, Y11, X10, Y11)
-        g.DrawLine(chassisPen, X1, Y13, X1, Y13)
+        g.DrawLine(chassisPen, X1, Y13, X10, Y13)
         g.DrawLine(chassisPen, X1, Y12, X10, Y12)
         g.DrawLine(chassisPen, X10, chassisstart, X10, Y12)
         g.DrawLine(chassisPen, X1, chassisstart, X10, chassisstart)
@@ -377,6 +378,16 @@ Public Class Machine
             g.DrawLine(radiusPen, X1, Y17, X17, Y17)
             g.DrawLine(heightPen, X17, Y17, X17, groundlevel)
         End If
+        groundPen.Dispose()
+        liftPointPen.Dispose()
+        stubPen.Dispose()
+        stubPinPen.Dispose()
+        forePen.Dispose()
+        dipperPen.Dispose()
+        chassisPen.Dispose()
+        heightPen.Dispose()
+        radiusPen.Dispose()
+        greyPen.Dispose()
     End Sub
 
     Public Sub calcradandheight()
