@@ -593,6 +593,7 @@ Module Messages
             Exit Sub
         End If
         OurFileStreamRead = System.IO.File.OpenText(FilePath)
+        Try
         ' getval depends on these counters, so they must be reset for each newly opened file
         ' before the first lookup. usCSum is also reset before any numeric value is read.
         dwLineNo = 1
@@ -987,6 +988,7 @@ Module Messages
             getvar(dsWrongCANspeedForSensors, "dsWrongCANspeedForSensors")
             getvar(dsAngleSensorsFault, "dsAngleSensorsFault")
             getvar(dsLOHModeChangeWarn, "dsLOHModeChangeWarn")
+            getvar(dsAnalogInputsReset, "dsAnalogInputsReset")
 
             getvar(dsChange, "dsChange")
             getvar(dsTo, "dsTo")
@@ -1088,6 +1090,7 @@ Module Messages
             getvar(dsI32, "dsI32")
             getvar(dsI33, "dsI33")
             getvar(dsI34, "dsI34")
+            getvar(dsI35, "dsI35")
             getvar(dsNoErrors, "dsNoErrors")
             getvar(dsE1, "dsE1")
             getvar(dsE2, "dsE2")
@@ -1234,8 +1237,10 @@ Module Messages
             getvar(dsOp, "dsOp")
 
         End If
-        ' The stream is closed only on this path, after all lookups are done.
-        OurFileStreamRead.Close()
+        Finally
+            ' The stream is closed after all lookups are done, or when one of them fails.
+            OurFileStreamRead.Close()
+        End Try
     End Sub
     'can only shorten functions with byref for elements written to and byval for elements read from.
 
