@@ -120,6 +120,7 @@ Partial Public Module Module2
                             TW = TippingCRl1W(AxleLock, intCant, intGrad, intSlew)
                             strErr = CheckDataError(TW, False, AxleLock, intCant, intGrad, intSlew, 1)
                             If TW.TypedLoad = 1 Then
+                                strErr = ""
                             ElseIf strErr <> "" Then
                                 Exit Try
                             End If
@@ -148,6 +149,7 @@ Partial Public Module Module2
                     TW = TippingCRd(AxleLock, intSlew)
                     strErr = CheckDataError(TW, True, AxleLock, intCant, intGrad, intSlew, 1)
                     If TW.TypedLoad = 1 Then
+                        strErr = ""
                     ElseIf strErr <> "" Then
                         Exit Try
                     End If
@@ -172,6 +174,7 @@ Partial Public Module Module2
                         ' message, which says 2 WHEEL.
                         strErr = CheckDataError(TW, False, enumAxleLockState.AllLocked, intCant, intGrad, intSlew, 2)
                         If TW.TypedLoad = 1 Then
+                            strErr = ""
                         ElseIf strErr <> "" Then
                             Exit Try
                         End If
