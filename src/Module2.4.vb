@@ -47,6 +47,7 @@ Partial Public Module Module2
         End If
         ' Create an instance of StreamReader to read from a file on SD card.
         OurFileStreamRead = IO.File.OpenText(strFile)
+        Try
 
         'start readback with 1 as the first operation is to increment line no.
         'this stops clearing of checksum if inline tests are allowed
@@ -300,8 +301,10 @@ Partial Public Module Module2
         getdbl(dblDipperYStep)
 
         '********  endlist *******
+        Finally
         ' Close the file when finished.
         OurFileStreamRead.Close()
+        End Try
 
         ' This is done only after every line has been read, so the stored sum covers the whole
         ' file.
