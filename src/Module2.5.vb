@@ -62,6 +62,7 @@ Partial Module Module2
 
         ' The reader is shared at module level. It is closed only at the end of this sub.
         OurFileStreamRead = File.OpenText(strFile)
+        Try
         dwLineNo = 1
         ' usCSum starts at zero for each read and is copied to dwCSumSettings after the file
         ' closes, so that value covers this read only.
@@ -310,7 +311,9 @@ Partial Module Module2
         blnAdditionalBackStabSettingsEnabled = CBool(getint())
         getint(eLowRailInputOptions)
 
-        OurFileStreamRead.Close()
+        Finally
+            OurFileStreamRead.Close()
+        End Try
         ' The 16-bit sum fits in Int32, so the range is 0 to 65535.
         dwCSumSettings = usCSum
 
