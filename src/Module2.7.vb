@@ -18,6 +18,7 @@ Partial Public Module Module2
             Exit Sub
         End If
         OurFileStreamRead = System.IO.File.OpenText(strFile)
+        Try
         ' Line counting and the checksum restart here, before the first field is read.
         dwLineNo = 1 'read file, overwrite current parameters
         ' The final value of usCSum is saved into dwCSumUser after the file is closed.
@@ -588,7 +589,9 @@ Partial Public Module Module2
 
         ' This is the last field. Anything the writer adds after the RF link flag must be read
         ' here, before the close.
-        OurFileStreamRead.Close()
+        Finally
+            OurFileStreamRead.Close()
+        End Try
         ' Saved only after every field has been read, so it covers the whole file.
         dwCSumUser = usCSum 'save
     End Sub
