@@ -360,6 +360,7 @@ Partial Module Module2
         fi = New System.IO.FileInfo(strFile)
 
         'If the log file for today does not exist then create it else add data to it
+        Try
         If fi.Exists Then
             swl = fi.AppendText
         Else
@@ -428,8 +429,10 @@ Partial Module Module2
             'Extra log errors
             swl.WriteLine(TraceStr)
         End If
-        'Now done. Tidy up
-        swl.Close()
+        Finally
+            'Now done. Tidy up
+            If swl IsNot Nothing Then swl.Close()
+        End Try
     End Sub
 
     Public Sub AddLogToTrace()
