@@ -258,6 +258,7 @@ Partial Module Module2
             Exit Sub
         End If
         dwRoadDuty = vbFalse
+        blnIncorrectTippingDataFile = False
         Clear1WTippingData()
         Try
             ' Sections must be read in the order TippingFileWrite1W writes them: rail by lock,
@@ -493,7 +494,10 @@ Partial Module Module2
         For CantPoint = 0 To 3
             For GradPoint = 0 To 1
                 For SlewPoint As Integer = 0 To MAXSLEWIDX
-                    ParseLine(WkTipRw, tipfile, SlewPoint)
+                    If Not ParseLine(WkTipRw, tipfile, SlewPoint) Then
+                        WkTipRw = New TippingCS
+                        WkTipRw.Dated = ""
+                    End If
                     TippingCRl2W(CantPoint, GradPoint, SlewPoint) = WkTipRw
                 Next
             Next
@@ -560,6 +564,8 @@ Partial Module Module2
         BRw.Cant = 0
         BRw.Grad = 0
         BRw.r = 0
+        BRw.CWt = 0
+        BRw.Extn = 0
         BRw.Dated = Format(DateTime.Parse(CStr(Now)), "ddMMMyy HH:mm")
 
         dwRoadDuty = vbFalse

@@ -61,6 +61,26 @@ Public Class CalculateTests
         End Using
     End Sub
 
+    ' A short tipping file for the retracted counterweight is cleared on its own: the next Calculate,
+    ' on the standard tables, rates the lift from TIPPING.CSV and leaves that file as it was.
+    <Fact>
+    Public Sub AShortTippingFileSpoilsNoOtherTable()
+        Using p As New StartedProgram(), folder As New TempDataFolder()
+            For Each stored In Directory.GetFiles(StartedProgram.ProgramFolder, "*.dat").Concat(Directory.GetFiles(StartedProgram.ProgramFolder, "*.CSV"))
+                File.Copy(stored, IO.Path.Combine(folder.Path, IO.Path.GetFileName(stored)))
+            Next
+            Dim alt = IO.Path.Combine(folder.Path, "TIPPALT.CSV"), tipping = IO.Path.Combine(folder.Path, "TIPPING.CSV")
+            File.WriteAllLines(alt, File.ReadAllLines(alt).Take(20))
+            Dim before = File.ReadAllText(tipping)
+            p.Form.chkCwtOut.Checked = True
+            Calculate(p.Form, "1.00", "5.00", "2.00", "0", "90")
+            p.Form.chkCwtOut.Checked = False
+            Calculate(p.Form, "1.00", "5.00", "2.00", "0", "90")
+            Assert.Equal(before, File.ReadAllText(tipping))
+            Assert.Equal("LIFT OK AT", p.Form.Label70.Text)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub EmptyOrNonNumericRadiusOrHeightIsRefused()
         Using p As New StartedProgram()
