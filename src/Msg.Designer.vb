@@ -10,6 +10,9 @@ Partial Class Msg
 
     'Form overrides dispose.
     Protected Overloads Overrides Sub Dispose(ByVal Disposing As Boolean)
+        If Disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
         MyBase.Dispose(Disposing)
     End Sub
     Friend WithEvents btnOkC As System.Windows.Forms.Button
