@@ -50,7 +50,7 @@ Class SerialComms
         End Select
 
         Port.BaudRate = BaudRate
-        Port.StopBits = IO.Ports.StopBits.Two
+        Port.StopBits = StopBits
         ' ReadByte gives up after 150 ms without data, so the reader thread regularly gets back to
         ' its run flag and the run event.
         Port.ReadTimeout = m_ClosePeriod
@@ -80,6 +80,10 @@ Class SerialComms
         Try
             Port.Open()
         Catch ex As Exception
+            m_RunThread = False
+            m_RequestRun.Set()
+            m_ProcessThread.Join(1500)
+            Port.Dispose()
             Throw New InvalidConfiguration(If(ex.InnerException Is Nothing, ex.Message, ex.InnerException.ToString))
         End Try
 
