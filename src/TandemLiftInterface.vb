@@ -85,7 +85,7 @@ Public Class TandemLiftInterface
     ' Handle the setting and getting of whether we have timed out in communication
     Public Property HasTimedOut() As Boolean
         Get
-            Return (System.Environment.TickCount() - LastValidMessageTicks) > TIMEOUT
+            Return ((CLng(System.Environment.TickCount()) - CLng(LastValidMessageTicks)) And &H7FFFFFFFL) > TIMEOUT
         End Get
         Set(ByVal newValue As Boolean)
             If newValue = True Then
