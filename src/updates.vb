@@ -2304,6 +2304,7 @@ Public Module updates
             If dblOffsetMis > dblAngleMisLim Then dwOffsetMis = 1
         End If
 
+        dwSafetyWallsOn = 1
         ' Other constraints have gone in, plus this is widest
         If dwslewlim = 0 Then
             If dwSafetyLimits = 1 Then
@@ -2315,7 +2316,6 @@ Public Module updates
         Else
             dwSlewFastestOp = 0
         End If
-        dwSafetyWallsOn = 1
         dwSafetyOffOp = 0
 
         If dblSlewMis > dblSlewMisLim Then dwSlwMis = 1
@@ -2470,7 +2470,7 @@ Public Module updates
             HiBStab = BackingCRd(eAxleLocked, nextSlewIdx)
             ' A return of 0 means a table entry was empty. DoBackwards then falls back to the
             ' table-free CheckUnstable test.
-            If Interp(dblSlewAngle, LoBStab.Slew, HiBStab.Slew, dblRrr, LoBStab.r, HiBStab.r) = 0 Then
+            If Interp(dblSlewAngle, LoBStab.Slew, If(HiBStab.Slew < LoBStab.Slew, HiBStab.Slew + 360.0#, HiBStab.Slew), dblRrr, LoBStab.r, HiBStab.r) = 0 Then
                 Return 0
             End If
         Else 'Load lower and higher cant data from lower and higher slew indices
@@ -2488,6 +2488,7 @@ Public Module updates
                 Return 0
             End If
             RadHi = dblInter * (HiBStab.Slew - LoBStab.Slew) + LoBStab.Slew
+            If RadHi < RadLo Then RadHi = RadHi + 360.0#
             If Interp(dblSlewAngle, RadLo, RadHi, dblRrr, rLoSlew, rHiSlew) = 0 Then
                 Return 0
             End If
