@@ -870,7 +870,7 @@ Partial Public Class Form1
 
 #End Region
 
-#Region " Moved from Form1.3.2.vb (members no other piece holds) "
+#Region " Display, slew range and safe arcs "
 
     ' *****************************************************************************
     ' Proc name : UpdateDisplay

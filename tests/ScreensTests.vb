@@ -1,4 +1,4 @@
-' The other screens and commands (issue 8): machine view, extra info, max height, clipboard, guide,
+' The other screens and commands: machine view, extra info, max height, clipboard, guide,
 ' load chart, boom angles, backwards stability settings, system errors, turret limits.
 <Collection("Program")>
 Public Class ScreensTests
