@@ -1,5 +1,5 @@
-' The advanced options behind CONFIGURE MACHINE and the passcode (Form1.5.vb), Save User, and the
-' four-boom calculation options (_4BoomCalcOptions).
+' The advanced options behind CONFIGURE MACHINE and the passcode (Form1.StartAndChecksums.vb),
+' Save User, and the four-boom calculation options (_4BoomCalcOptions).
 <Collection("Program")>
 Public Class AdvancedTests
 

@@ -1,5 +1,6 @@
-' Calculate (btnCalc_Click, Form1.3.vb) and the lift search behind it (Form1.Calculate.vb), on the
-' machine of the shipped data files, through Form1 as the program starts it.
+' Calculate (btnCalc_Click, Form1.DisplayAndButtons.vb) and the lift search behind it
+' (Form1.Calculate.vb), on the machine of the shipped data files, through Form1 as the program
+' starts it.
 <Collection("Program")>
 Public Class CalculateTests
 

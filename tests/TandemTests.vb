@@ -1,5 +1,5 @@
-' Single or tandem lift on Form1 (Form1.4.vb), the COP008 target-load calculator (Cop008.vb) and
-' the target load that the lift search takes from them (SetupTargetLoad).
+' Single or tandem lift on Form1 (Form1.OptionsAndEntries.vb), the COP008 target-load calculator
+' (Cop008.vb) and the target load that the lift search takes from them (SetupTargetLoad).
 <Collection("Program")>
 Public Class TandemTests
 

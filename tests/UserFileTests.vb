@@ -1,4 +1,5 @@
-' user.dat: UserFileSave (Module2.6.vb) writes what UserFileRead (Module2.7.vb) reads back.
+' user.dat: UserFileSave (Module2.UserFileSave.vb) writes what UserFileRead
+' (Module2.UserFileRead.vb) reads back.
 <Collection("Program")>
 Public Class UserFileTests
 

@@ -320,8 +320,9 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' The passcode is dwPassword (Module2.2.vb); other text shows nothing. The advanced options
-    ''' take the place of the view machine, info and max height buttons until AdvancedTimer_Tick.
+    ''' The passcode is dwPassword (Module2.Variables.vb); other text shows nothing. The advanced
+    ''' options take the place of the view machine, info and max height buttons until
+    ''' AdvancedTimer_Tick.
     ''' </summary>
     Private Sub AdvPassword_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AdvPassword.TextChanged
         If AdvPassword.Text <> CStr(dwPassword) Then Exit Sub
