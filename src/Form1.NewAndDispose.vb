@@ -9,7 +9,7 @@ Partial Public Class Form1
     Public Sub New()
         MyBase.New()
 
-        Dim lUSCulture As System.Globalization.CultureInfo
+        Dim lBritishCulture As System.Globalization.CultureInfo
 
         ' Cleared before InitializeComponent and only set after it returns, so work done while the
         ' designer code runs happens before initialisation counts as finished.
@@ -20,11 +20,11 @@ Partial Public Class Form1
             ' Culture is set before InitializeComponent so the controls are built, and numbers are
             ' parsed and shown, with en-GB rules (a '.' decimal separator) whatever the Windows
             ' regional settings are.
-            lUSCulture = System.Globalization.CultureInfo.CreateSpecificCulture(ENGLISH_BRITISH)
-            System.Threading.Thread.CurrentThread.CurrentCulture = lUSCulture
+            lBritishCulture = System.Globalization.CultureInfo.CreateSpecificCulture(ENGLISH_BRITISH)
+            System.Threading.Thread.CurrentThread.CurrentCulture = lBritishCulture
             ' The UI culture is switched as well so that resources and messages resolve for en-GB
             ' too.
-            System.Threading.Thread.CurrentThread.CurrentUICulture = lUSCulture
+            System.Threading.Thread.CurrentThread.CurrentUICulture = lBritishCulture
         Catch ex As ArgumentException
             ' CreateSpecificCulture throws ArgumentException for a culture name it does not know.
             ' The form then keeps the machine's culture and still loads, so number input follows

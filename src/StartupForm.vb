@@ -4,9 +4,9 @@ Public Class StartupForm
     Const STARTUP_FILE_TYPE As String = "rtf"
 
     ''' <summary>
-    ''' Despite its name, this handles btnOK. The hidden Button1 has no handler here.
+    ''' The hidden Button1 has no handler here.
     ''' </summary>
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
+    Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
         Me.Close()
     End Sub
 

@@ -1167,7 +1167,7 @@ Public Module updates
         Static upperCantIndex, upperGradIndex, grdI As Integer
         Static dblTipCon, dblDGrad, dblDCant, dblFrac As Double
         Static hasOneWheelHydLimitActivated, hasTwoWheelHydLimitActivated As Integer
-        Static Margin1W, Margin2W As Double
+        Static RatedLoad1W, RatedLoad2W As Double
         Static dblMarg, dblHydLoadMax_dp As Double
 
         Dim LoadOK As Boolean = False
@@ -1387,12 +1387,12 @@ Public Module updates
                 ' Means we shouldn't translate if the duty per cents of the 1 and 2 wheel tippings are different,
                 ' select the one with the least margin and then select the duty accordingly
                 If dwTipType = (4 Or 8) Then 'If we are looking at both the 1 and 2 wheel tippings
-                    ' Despite the names, these are the rated loads (dblMlt × duty / 100), and the
-                    ' smaller one decides the type. Example: 1W 10000 at 90 gives 9000, and 2W
-                    ' 12000 at 70 gives 8400, so type 8 is chosen. A tie also goes to type 8.
-                    Margin1W = dblMlt1w - dblMlt1w * (100 - dwDutyPerCentRlLkd1W) / 100.0#
-                    Margin2W = dblMlt2w - dblMlt2w * (100 - dwDutyPerCentRlLkd2W) / 100.0#
-                    If Margin1W < Margin2W Then
+                    ' The rated loads (dblMlt × duty / 100): the smaller one decides the type.
+                    ' Example: 1W 10000 at 90 gives 9000, and 2W 12000 at 70 gives 8400, so type 8
+                    ' is chosen. A tie also goes to type 8.
+                    RatedLoad1W = dblMlt1w - dblMlt1w * (100 - dwDutyPerCentRlLkd1W) / 100.0#
+                    RatedLoad2W = dblMlt2w - dblMlt2w * (100 - dwDutyPerCentRlLkd2W) / 100.0#
+                    If RatedLoad1W < RatedLoad2W Then
                         dwTipType = 4
                     Else
                         dwTipType = 8
