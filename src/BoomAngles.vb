@@ -83,7 +83,6 @@ Public Class BoomAngles
         strErr = ""
         Try
             'Call the function to validate the contents of the text box.      
-            s = CType(sender, TextBox).Text
             s = txtToCheck.Text
 
 

@@ -120,12 +120,12 @@ Partial Public Class Form1
         dwRadMethod = -CInt(chkRadMethod.Checked)
 
         ' Cant is a height across the rail gauge, gradient is 1:x or a percentage
-        cantAngle = Math.Asin(Math.Min(Math.Abs(Val(txtCant.Text)) / dwGauge, 1)) * (180 / Math.PI)
+        cantAngle = Math.Asin(Math.Min(Math.Abs(Val(txtCant.Text)) / dwGauge, 1)) * RADTODEG
         gradVal = Math.Abs(Val(txtGrad.Text))
         If btnPerCent.Checked Then
-            gradAngle = Math.Atan(gradVal / 100) * (180 / Math.PI)
+            gradAngle = Math.Atan(gradVal / 100) * RADTODEG
         ElseIf gradVal <> 0 Then
-            gradAngle = Math.Atan(1 / gradVal) * (180 / Math.PI)
+            gradAngle = Math.Atan(1 / gradVal) * RADTODEG
         End If
         If btnCantUp.Checked Then
             cantAngles = {cantAngle}

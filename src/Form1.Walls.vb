@@ -85,7 +85,7 @@ Partial Public Class Form1
     Private Function TailPassesWallAt(ByVal tailx As Double, ByVal lastPhi As Integer, ByVal wall As Double) As Integer
         Dim phi As Integer
         For phi = 1 To lastPhi
-            If tailx * Math.Sin(phi * (Math.PI / 180)) + dblTailz * Math.Abs(Math.Cos(phi * (Math.PI / 180))) > wall Then Return phi
+            If tailx * Math.Sin(phi * DEGTORAD) + dblTailz * Math.Abs(Math.Cos(phi * DEGTORAD)) > wall Then Return phi
         Next
         Return 0
     End Function

@@ -336,7 +336,7 @@ Partial Module Module2
         tipfilepath = tipfilepath + "\" + tipfile
 
         sw = New StreamWriter(tipfilepath, False) ' rewrite
-        sw.WriteLine("' Written at " + Format(DateTime.Parse(CStr(Now)), "ddMMMyy HH:mm"))
+        sw.WriteLine("' Written at " + Format(Now, "ddMMMyy HH:mm"))
         sw.WriteLine("{0}   ' strFormatVersion", FormatVersion)
         sw.WriteLine("{0}   ' strMake", strMake)
         sw.WriteLine("{0}   ' strModel", strModel)
@@ -566,7 +566,7 @@ Partial Module Module2
         BRw.r = 0
         BRw.CWt = 0
         BRw.Extn = 0
-        BRw.Dated = Format(DateTime.Parse(CStr(Now)), "ddMMMyy HH:mm")
+        BRw.Dated = Format(Now, "ddMMMyy HH:mm")
 
         dwRoadDuty = vbFalse
         For LkdIdx = vbFalse To TypeHi
