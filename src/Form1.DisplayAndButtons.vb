@@ -363,12 +363,13 @@ Partial Public Class Form1
 
         Dim tempradius As Double
         Dim tempreach As Double
-        ' CDbl throws on empty or non-numeric text, so this box must hold a number in metres.
-        tempradius = CDbl(txtMaxLiftRadius.Text)
-
         tempreach = maxreach / 1000
 
-        If tempradius > tempreach Then
+        ' The box must hold a number in metres; anything else is refused as its Leave refuses it.
+        If Not Double.TryParse(txtMaxLiftRadius.Text, tempradius) Then
+            frmMsg.Show("Invalid Maximum Radius Value", vbOKOnly, 20000, "Ok", "Cancel")
+            CalculationDone = False
+        ElseIf tempradius > tempreach Then
             'radius beyond maxreach
             LblNotOk.Visible = True
             LblNotOk.Text = "Past Max Reach"

@@ -67,10 +67,10 @@ Partial Public Class Form1
                         txtSlewMax.Text = "270"
                     End If
 
-                    ' On this side the box is read as a slew angle, not a distance. CType throws
-                    ' if its text is not numeric.
+                    ' On this side the box is read as a slew angle, not a distance; text that is
+                    ' not a number reads as 0.
                     txtSlewMin.Text = txtSetRightDistanceToCentre.Text
-                    slewfromwallright = CType(txtSlewMin.Text, Integer)
+                    slewfromwallright = CInt(Val(txtSlewMin.Text))
                     If slewfromwallright < 90 Then 'had to check here 
                         wallallow = 2
                     End If
@@ -92,7 +92,7 @@ Partial Public Class Form1
                         txtSlewMin.Text = "90"
                     End If
                     txtSlewMax.Text = txtSetLeftDistanceToCentre.Text
-                    slewfromwallleft = CType(txtSlewMax.Text, Integer)
+                    slewfromwallleft = CInt(Val(txtSlewMax.Text))
                     If slewfromwallleft > 270 Then
                         wallallow = 3
                     End If
@@ -181,7 +181,7 @@ Partial Public Class Form1
                     ' This mirrors the unswapped case with the test reversed: the right wall angle
                     ' counts when it is above 90.
                     txtSlewMax.Text = txtSetRightDistanceToCentre.Text
-                    slewfromwallright = CType(txtSlewMax.Text, Integer)
+                    slewfromwallright = CInt(Val(txtSlewMax.Text))
                     If slewfromwallright > 90 Then
                         wallallow = 2
                     End If
@@ -203,7 +203,7 @@ Partial Public Class Form1
                         txtSlewMax.Text = "90"
                     End If
                     txtSlewMin.Text = txtSetLeftDistanceToCentre.Text
-                    slewfromwallleft = CType(txtSlewMin.Text, Integer)
+                    slewfromwallleft = CInt(Val(txtSlewMin.Text))
                     If slewfromwallleft < 270 Then
                         wallallow = 3
                     End If

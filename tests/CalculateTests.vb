@@ -86,16 +86,21 @@ Public Class CalculateTests
     Public Sub EmptyOrNonNumericRadiusOrHeightIsRefused()
         Using p As New StartedProgram()
             Dim f = p.Form
+            ' Pressed with the box emptied but never left, Calculate refuses it too, and the result
+            ' buttons work again.
+            f.txtMaxLiftRadius.Text = ""
+            f.btnCalc.PerformClick()
+            Assert.True(f.btnViewMachine.Enabled)
             f.txtMaxLiftRadius.Focus()
             f.txtMaxLiftRadius.Text = ""
             f.btnCalc.Focus()
-            Assert.Equal({"Invalid Maximum Radius Value"}, p.Answers.Seen)
+            Assert.Equal({"Invalid Maximum Radius Value", "Invalid Maximum Radius Value"}, p.Answers.Seen)
             Assert.Equal("", f.txtMaxLiftRadius.Text)
             f.txtMaxLiftRadius.Text = "5"
             f.txtHeightMax.Focus()
             f.txtHeightMax.Text = "two"
             f.btnCalc.Focus()
-            Assert.Equal({"Invalid Maximum Radius Value", "Invalid Maximum Height Value"}, p.Answers.Seen)
+            Assert.Equal({"Invalid Maximum Radius Value", "Invalid Maximum Radius Value", "Invalid Maximum Height Value"}, p.Answers.Seen)
             Assert.Equal("two", f.txtHeightMax.Text)
             Assert.Equal("5.00", f.txtMaxLiftRadius.Text)
         End Using

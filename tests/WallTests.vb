@@ -86,6 +86,17 @@ Public Class WallTests
         End Using
     End Sub
 
+    ' With the left wall only, the right box holds the right slew angle; none at all is refused like
+    ' one under 90, before any calculation.
+    <Fact>
+    Public Sub AnEmptyRightSlewAngleIsRefused()
+        Using program As New StartedProgram()
+            CalculateWithWall(program.Form, True, "3.00", "")
+            Assert.False(CalculationDone)
+            Assert.Contains("Please enter a Right Slew angle of 90 degrees or more", program.Answers.Seen)
+        End Using
+    End Sub
+
     ' Slewing left swings the tail into a right wall; over the front end the slew range lies round
     ' 0/360, so the angle to use is read from 0 (the right slew box holds 45 after the swap).
     <Fact>
